@@ -292,46 +292,46 @@ Module ModCommon
             ' NewData. Otherwise the exception is shown as a warning.
             Select Case Index
                 Case TransMode.Viewdata, TransMode.NewData
-                    mFrm.ButtonStatus = New Object() {"tsbNew", True}
-                    mFrm.ButtonStatus = New Object() {"tsbSave", False}
-                    mFrm.ButtonStatus = New Object() {"tsbPrint", True}
-                    mFrm.ButtonStatus = New Object() {"tsbReport", True}
-                    mFrm.ButtonStatus = New Object() {"tsbDelete", True}
-                    mFrm.ButtonStatus = New Object() {"tsbFind", True}
-                    mFrm.ButtonStatus = New Object() {"tsbPrevious", True}
-                    mFrm.ButtonStatus = New Object() {"tsbNext", False}
+                    mFrm.ButtonStatus("tsbNew") = True
+                    mFrm.ButtonStatus("tsbSave") = False
+                    mFrm.ButtonStatus("tsbPrint") = True
+                    mFrm.ButtonStatus("tsbReport") = True
+                    mFrm.ButtonStatus("tsbDelete") = True
+                    mFrm.ButtonStatus("tsbFind") = True
+                    mFrm.ButtonStatus("tsbPrevious") = True
+                    mFrm.ButtonStatus("tsbNext") = False
                     pFrm.TsmSave.enabled = False
                     pFrm.Tsbdelete.enabled = False
                 Case 10
-                    mFrm.ButtonStatus = New Object() {"tsbNew", True}
-                    mFrm.ButtonStatus = New Object() {"tsbSave", False}
-                    mFrm.ButtonStatus = New Object() {"tsbPrint", True}
-                    mFrm.ButtonStatus = New Object() {"tsbReport", True}
-                    mFrm.ButtonStatus = New Object() {"tsbDelete", True}
-                    mFrm.ButtonStatus = New Object() {"tsbFind", True}
-                    mFrm.ButtonStatus = New Object() {"tsbPrevious", True}
-                    mFrm.ButtonStatus = New Object() {"tsbNext", True}
+                    mFrm.ButtonStatus("tsbNew") = True
+                    mFrm.ButtonStatus("tsbSave") = False
+                    mFrm.ButtonStatus("tsbPrint") = True
+                    mFrm.ButtonStatus("tsbReport") = True
+                    mFrm.ButtonStatus("tsbDelete") = True
+                    mFrm.ButtonStatus("tsbFind") = True
+                    mFrm.ButtonStatus("tsbPrevious") = True
+                    mFrm.ButtonStatus("tsbNext") = True
                     pFrm.TsmSave.enabled = False
                 Case 3
-                    mFrm.ButtonStatus = New Object() {"tsbNew", True}
-                    mFrm.ButtonStatus = New Object() {"tsbSave", False}
-                    mFrm.ButtonStatus = New Object() {"tsbPrint", True}
-                    mFrm.ButtonStatus = New Object() {"tsbReport", True}
-                    mFrm.ButtonStatus = New Object() {"tsbDelete", True}
-                    mFrm.ButtonStatus = New Object() {"tsbFind", True}
-                    mFrm.ButtonStatus = New Object() {"tsbPrevious", True}
-                    mFrm.ButtonStatus = New Object() {"tsbNext", True}
+                    mFrm.ButtonStatus("tsbNew") = True
+                    mFrm.ButtonStatus("tsbSave") = False
+                    mFrm.ButtonStatus("tsbPrint") = True
+                    mFrm.ButtonStatus("tsbReport") = True
+                    mFrm.ButtonStatus("tsbDelete") = True
+                    mFrm.ButtonStatus("tsbFind") = True
+                    mFrm.ButtonStatus("tsbPrevious") = True
+                    mFrm.ButtonStatus("tsbNext") = True
                     pFrm.TsmSave.enabled = False
                 Case 4
-                    mFrm.ButtonStatus = New Object() {"tsbNew", True}
-                    mFrm.ButtonStatus = New Object() {"tsbSave", False}
+                    mFrm.ButtonStatus("tsbNew") = True
+                    mFrm.ButtonStatus("tsbSave") = False
                     ' Case 4 is the only case that disables Print, Report and Delete.
-                    mFrm.ButtonStatus = New Object() {"tsbPrint", False}
-                    mFrm.ButtonStatus = New Object() {"tsbReport", False}
-                    mFrm.ButtonStatus = New Object() {"tsbDelete", False}
-                    mFrm.ButtonStatus = New Object() {"tsbFind", True}
-                    mFrm.ButtonStatus = New Object() {"tsbPrevious", True}
-                    mFrm.ButtonStatus = New Object() {"tsbNext", True}
+                    mFrm.ButtonStatus("tsbPrint") = False
+                    mFrm.ButtonStatus("tsbReport") = False
+                    mFrm.ButtonStatus("tsbDelete") = False
+                    mFrm.ButtonStatus("tsbFind") = True
+                    mFrm.ButtonStatus("tsbPrevious") = True
+                    mFrm.ButtonStatus("tsbNext") = True
                     pFrm.TsmSave.enabled = False
             End Select
             mFrm = Nothing

@@ -16,7 +16,7 @@ Partial Public Class clsImport
                     cmd.CommandText = "Select 'x' from SchedulerMaster where Sch_Name=?" & " AND SCH_ID<>" & IIf(Trim(frm.DGV2.Item("dgvAction", row).Value.ToString.ToUpper & "") = "CREATE NEW", 0, Val(frm.DGV2.Item("dgvSName", row).Tag & ""))
                     cmd.Parameters.Clear()
                     cmd.Parameters.AddWithValue("@Sch_Name", Trim(frm.DGV2.Item("dgvSname", row).Value))
-                    cmd.Connection = AccessConn()
+                    cmd.Connection = AccessConn
                     If Trim(cmd.ExecuteScalar & "") = "x" Then
                         MsgBox("The schedule name entered already exists.")
                         frm.DGV2.Item("dgvSname", row).ReadOnly = False

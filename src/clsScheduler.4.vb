@@ -174,4 +174,35 @@ SaveFailed:
         End Try
     End Function
 
+    ''' <summary>
+    ''' Checks the trip before it is saved: a name is required and no other trip (pId is excluded,
+    ''' 0 for a copy) may have it; then every detail grid is checked by its own validator.
+    ''' </summary>
+    Private Function ValidateData(ByVal pId As Integer) As Boolean
+        Dim ObjCmd As OleDbCommand = Nothing
+        ValidateData = False
+        Try
+            If Trim(mfrm.TxtSchNo.Text) = "" Then
+                ShowMessage("Please enter a schedule name to save the schedule. ", "Warning")
+                mfrm.TxtSchNo.Focus()
+                Exit Function
+            End If
+            ObjCmd = New OleDbCommand
+            ObjCmd.Connection = AccessConn
+            ObjCmd.CommandText = "Select 'x' from SchedulerMaster where Sch_Name=? and Sch_Id<>" & pId
+            ObjCmd.Parameters.AddWithValue("@SchName", Trim(mfrm.TxtSchNo.Text))
+            If Trim(ObjCmd.ExecuteScalar() & "") = "x" Then
+                ShowMessage("The schedule name entered already exists.", "Warning")
+                mfrm.TxtSchNo.Focus()
+                Exit Function
+            End If
+            ValidateData = ValidatePaymentDetail() AndAlso ValidateExchangeDetail() AndAlso ValidateExpenceDetail() AndAlso _
+                ValidateFlightDetail() AndAlso ValidateHotelDetail() AndAlso ValidateAppointmentDetail() AndAlso ValidateVisitReport()
+        Catch ex As Exception
+            ShowMessage(ex.Message, "Warning")
+        Finally
+            If Not ObjCmd Is Nothing Then ObjCmd.Dispose()
+        End Try
+    End Function
+
 End Class

@@ -456,13 +456,6 @@ Partial Public Class clsScheduler
     ''' Keeps only digits, commas, minus signs and spaces, and drops everything else. For example,
     ''' "12, 15;x" becomes "12, 15".
     ''' </summary>
-    Private Function SafeIdList(ByVal pList As String) As String
-        Dim sb As New StringBuilder
-        For Each ch As Char In pList
-            If Char.IsDigit(ch) Or ch = ","c Or ch = "-"c Or ch = " "c Then sb.Append(ch)
-        Next
-        Return sb.ToString
-    End Function
 #End Region
 
 End Class

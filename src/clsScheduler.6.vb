@@ -10,6 +10,7 @@ Partial Public Class clsScheduler
     Private Function SaveFlightdetail(ByVal Cmd As Object, Optional ByVal blnSaveAs As Boolean = False) As Boolean
         Dim blnSuccess As Boolean = False
         Dim lngFlightId As Integer
+        Dim strSQL As String
         Try
             SaveFlightdetail = False
             With mfrm.dgvFlight

@@ -53,7 +53,7 @@ Partial Public Class frmSchedule
             Select Case UserResult
                 Case clsActivation.UserValidityResult.RegisteredProduct
                     objSplash.lblLic.text = "Licensed to " & My.Computer.Name
-                Case clsActivation.UserValidityResult.InvalidConfiguration
+                Case clsActivation.UserValidityResult.ConfigurationNotExists
                     objActivation.lblTrial.Text = "NOTE: No Valid configuration exists. If you have already purchased " & vbCr & "the product contact your vendor"
                     objActivation.cmdALater.Enabled = False
                 Case clsActivation.UserValidityResult.CorruptedConfiguration
@@ -62,9 +62,9 @@ Partial Public Class frmSchedule
                     objActivation.lblTrial.Text = "ERROR #1089: Corrupted Configuration. Reconfigure the application " & vbCr & "to solve this problem. If the problem persists contact your Vendor. "
                     objActivation.cmdANow.visible = False
                     objActivation.txtUserkey.text = "XXXX-XXXX-XXXX-XXXX"
-                Case clsActivation.UserValidityResult.ExitApplication
+                Case clsActivation.UserValidityResult.ExitFromApplication
                     End
-                Case clsActivation.UserValidityResult.TrialProduct
+                Case clsActivation.UserValidityResult.TrialVersion
                     objSplash.lblLic.text = ""
                     objSplash.lblLic.text = "Licensed to : Trial version"
                     ' Zero days left counts as expired, the same as a negative count.
@@ -111,6 +111,35 @@ Partial Public Class frmSchedule
             End
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Opens the database (made on the first start) and loads the default employee and home currency
+    ''' into the globals. When either is missing, frmStart asks for them; its Cancel returns False.
+    ''' </summary>
+    Private Function VarifyDefaultData() As Boolean
+        Dim dtTable As New DataTable
+        Dim dtAdapter As OleDb.OleDbDataAdapter
+        VarifyDefaultData = False
+        Try
+            If Not ConnectDatabase() Then Exit Function
+            dtAdapter = New OleDb.OleDbDataAdapter("select Emp_Id,Emp_Name,Emp_CompName,Curr_Id,Curr_Name from EmployeeMaster,CurrencyMaster where Emp_IsDefault=-1 and Curr_IsDefault=-1", AccessConn)
+            dtAdapter.Fill(dtTable)
+            If dtTable.Rows.Count = 0 Then
+                If New frmStart().Show(Me) = "" Then Exit Function
+                dtAdapter.Fill(dtTable)
+            End If
+            With dtTable.Rows(0)
+                gDefltEmpId = .Item("Emp_Id")
+                gDefltEmpName = .Item("Emp_Name") & ""
+                gDefltCompName = .Item("Emp_CompName") & ""
+                gDefltCurrId = .Item("Curr_Id")
+                gDefltCurrName = .Item("Curr_Name") & ""
+            End With
+            VarifyDefaultData = True
+        Catch ex As Exception
+            ShowMessage(ex.Message, "Warning")
+        End Try
+    End Function
 
     ''' <summary>
     ''' Fills the copy buffer with the selected rows of pGrid. A cut also deletes the selection and

@@ -1,0 +1,124 @@
+Imports System.IO
+Imports System.Threading
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' Test helper: starts the program as its user does, answers its modal dialogs from a timer on the
+''' UI thread (the dialog's own nested message loop runs it), and reads the database file.
+''' </summary>
+Public Class Ui
+    Implements IDisposable
+
+    Private ReadOnly mAnswers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+    Private ReadOnly mSeen As New List(Of String)
+    Private WithEvents mTimer As New System.Windows.Forms.Timer With {.Interval = 100}
+    Private ReadOnly mWatchdog As System.Threading.Timer
+    Private mContext As SynchronizationContext
+    Public Shared Folder As String
+
+    ''' <summary>A fresh install: a new working folder, no registry keys and no licence file.</summary>
+    Public Shared Sub FreshInstall()
+        Folder = Path.Combine(Path.GetTempPath(), "tt-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Environment.CurrentDirectory = Folder
+        Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("TripTotal.Application", False)
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE").DeleteSubKeyTree("TripTotal", False)
+        File.Delete(Application.UserAppDataPath.Substring(0, 3) & "TripTotal")
+    End Sub
+
+    ''' <summary>Every test ends in this many seconds: then the open forms are closed.</summary>
+    Public Sub New(Optional ByVal seconds As Integer = 120)
+        WindowsFormsSynchronizationContext.AutoInstall = True
+        If SynchronizationContext.Current Is Nothing Then SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        mContext = SynchronizationContext.Current
+        mTimer.Start()
+        mWatchdog = New System.Threading.Timer(Sub() mContext.Post(Sub() TimeUp(), Nothing), Nothing, seconds * 1000, Timeout.Infinite)
+    End Sub
+
+    Public TimedOut As Boolean
+
+    Private Sub TimeUp()
+        TimedOut = True
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+    End Sub
+
+    ''' <summary>When a form of type T (or a message box with that text) opens modal, run the action.</summary>
+    Public Sub Answer(Of T As Form)(ByVal act As Action(Of T), Optional ByVal when As Func(Of T, Boolean) = Nothing)
+        mAnswers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(f) TypeOf f Is T AndAlso (when Is Nothing OrElse when(DirectCast(f, T))),
+            Sub(f) act(DirectCast(f, T))))
+    End Sub
+
+    ''' <summary>Clicks the button with this text on the next modal form whose text or labels hold pText.</summary>
+    Public Sub Click(ByVal pButtonText As String, Optional ByVal pText As String = "")
+        mAnswers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(f) AllText(f).Contains(pText) AndAlso FindButton(f, pButtonText) IsNot Nothing,
+            Sub(f) FindButton(f, pButtonText).PerformClick()))
+    End Sub
+
+    ''' <summary>The texts of the modal forms that were answered or seen, in order.</summary>
+    Public ReadOnly Property Seen As List(Of String)
+        Get
+            Return mSeen
+        End Get
+    End Property
+
+    Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse Not f.Visible OrElse f.Tag Is "answered" Then Continue For
+            For Each a In mAnswers
+                If a.Key(f) Then
+                    mAnswers.Remove(a)
+                    f.Tag = "answered"
+                    mSeen.Add(AllText(f))
+                    a.Value(f)
+                    Return
+                End If
+            Next
+        Next
+    End Sub
+
+    Public Shared Function AllText(ByVal c As Control) As String
+        Dim s As String = c.Text
+        For Each child As Control In c.Controls
+            s &= " | " & AllText(child)
+        Next
+        Return s
+    End Function
+
+    Public Shared Function FindButton(ByVal c As Control, ByVal pText As String) As ButtonBase
+        For Each child As Control In c.Controls
+            If TypeOf child Is ButtonBase AndAlso child.Visible AndAlso child.Text.Replace("&", "") = pText Then Return child
+            Dim b = FindButton(child, pText)
+            If b IsNot Nothing Then Return b
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Runs the UI's message loop until the condition holds or the time is up.</summary>
+    Public Sub WaitFor(ByVal cond As Func(Of Boolean))
+        While Not cond() AndAlso Not TimedOut
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    Public Shared Function Scalar(ByVal sql As String) As Object
+        Using cn As New SqliteConnection("Data Source=" & Path.Combine(Folder, "Data.ttd"))
+            cn.Open()
+            Using cmd As New SqliteCommand(sql, cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Stop()
+        mWatchdog.Dispose()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+    End Sub
+End Class
