@@ -456,9 +456,9 @@ Module ModCommon
                 Select Case ArrCol(i, 0)
                     Case "ColId"
                         col1 = New System.Windows.Forms.DataGridViewTextBoxColumn
-                        col1.Name = "dgvColid"
+                        col1.Name = "dgvColId"
                         col1.Visible = False
-                        col1.Width = 0
+                        col1.Width = col1.MinimumWidth
                         dgv.Columns.Add(col1)
                     Case "ColSno"
                         col1 = New System.Windows.Forms.DataGridViewTextBoxColumn

@@ -7,7 +7,7 @@ Partial Public Class clsImport
             ' A value outside 0 to 4 matches no case, so the row is left as it was.
             Select Case i
                 Case 0
-                    frm.DGV2.Item("dgvSName", rowindex).Value = frm.DGV2.Item("dgvName", rowindex).Value
+                    frm.DGV2.Item("dgvSname", rowindex).Value = frm.DGV2.Item("dgvName", rowindex).Value
                     frm.DGV2.Item("dgvStatus", rowindex).Value = "None"
                     frm.DGV2.Item("dgvStatus", rowindex).Tag = "None"
                     frm.DGV2.Item("dgvExist", rowindex).Value = "No" : frm.DGV2.Item("dgvExist", rowindex).Tag = "No"
@@ -26,7 +26,7 @@ Partial Public Class clsImport
                     frm.DGV2.Item("dgvExchange", rowindex).Value = True
                     frm.DGV2.Item("dgvExpense", rowindex).Value = True
                     frm.DGV2.Item("dgvAppointment", rowindex).Value = True
-                    frm.DGV2.Item("dgvSName", rowindex).ReadOnly = False
+                    frm.DGV2.Item("dgvSname", rowindex).ReadOnly = False
                     frm.DGV2.Item("dgvAdvance", rowindex).readonly = False
                     frm.DGV2.Item("dgvExchange", rowindex).readonly = False
                     frm.DGV2.Item("dgvExpense", rowindex).ReadOnly = False
@@ -34,13 +34,13 @@ Partial Public Class clsImport
                 Case 1
                     ' Skip rows clear and lock the name and lock the option boxes, but the boxes
                     ' keep whatever checked state they already had.
-                    frm.DGV2.Item("dgvSName", rowindex).Value = ""
+                    frm.DGV2.Item("dgvSname", rowindex).Value = ""
 
 
                     frm.DGV2.Item("dgvAction", rowindex).Value = "Skip"
                     frm.DGV2.Item("dgvAction", rowindex).items.add("Skip")
 
-                    frm.DGV2.Item("dgvSName", rowindex).ReadOnly = True
+                    frm.DGV2.Item("dgvSname", rowindex).ReadOnly = True
 
                     frm.DGV2.Item("dgvStatus", rowindex).Value = "Date"
                     frm.DGV2.Item("dgvStatus", rowindex).Tag = "Date"
@@ -57,7 +57,7 @@ Partial Public Class clsImport
                     frm.DGV2.Item("dgvExpense", rowindex).ReadOnly = True
                     frm.DGV2.Item("dgvAppointment", rowindex).ReadOnly = True
                 Case 2
-                    frm.DGV2.Item("dgvSName", rowindex).Value = ""
+                    frm.DGV2.Item("dgvSname", rowindex).Value = ""
 
 
                     frm.DGV2.Item("dgvAction", rowindex).Value = "Skip"
@@ -70,7 +70,7 @@ Partial Public Class clsImport
 
                     frm.DGV2.Item("dgvStatus", rowindex).Style.Font = New Font("Tahoma", 8.25!, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
                     frm.DGV2.Item("dgvStatus", rowindex).Style.ForeColor = Color.Blue
-                    frm.DGV2.Item("dgvSName", rowindex).ReadOnly = True
+                    frm.DGV2.Item("dgvSname", rowindex).ReadOnly = True
 
                     frm.DGV2.Item("dgvAdvance", rowindex).readonly = True
                     frm.DGV2.Item("dgvExchange", rowindex).readonly = True
@@ -79,13 +79,13 @@ Partial Public Class clsImport
 
                 Case 3
 
-                    frm.DGV2.Item("dgvSName", rowindex).ReadOnly = True
-                    frm.DGV2.Item("dgvSName", rowindex).Value = ""
+                    frm.DGV2.Item("dgvSname", rowindex).ReadOnly = True
+                    frm.DGV2.Item("dgvSname", rowindex).Value = ""
 
                     frm.DGV2.Item("dgvAction", rowindex).Value = "Skip"
                     frm.DGV2.Item("dgvAction", rowindex).items.add("Skip")
 
-                    frm.DGV2.Item("dgvSName", rowindex).ReadOnly = True
+                    frm.DGV2.Item("dgvSname", rowindex).ReadOnly = True
 
                     frm.DGV2.Item("dgvStatus", rowindex).Value = "Date & Curreny"
                     frm.DGV2.Item("dgvStatus", rowindex).Tag = "Date & Curreny"
@@ -100,10 +100,10 @@ Partial Public Class clsImport
                     frm.DGV2.Item("dgvExpense", rowindex).ReadOnly = True
                     frm.DGV2.Item("dgvAppointment", rowindex).ReadOnly = True
                 Case 4
-                    frm.DGV2.Item("dgvSName", rowindex).ReadOnly = True
+                    frm.DGV2.Item("dgvSname", rowindex).ReadOnly = True
                     ' This copies by column position 1, not by name, so reordering the grid's
                     ' columns changes what is copied.
-                    frm.DGV2.Item("dgvSName", rowindex).Value = frm.DGV2.Item(1, rowindex).Value
+                    frm.DGV2.Item("dgvSname", rowindex).Value = frm.DGV2.Item(1, rowindex).Value
 
                     frm.DGV2.Item("dgvStatus", rowindex).Value = "None"
                     frm.DGV2.Item("dgvStatus", rowindex).Tag = "None"

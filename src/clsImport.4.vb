@@ -46,8 +46,8 @@ Partial Public Class clsImport
                 i = 0
             Else
                 i = 4
-                frm.DGV2.Item("dgvSName", rowindex).Value = dt.Rows(0)("Sch_Name")
-                frm.DGV2.Item("dgvSName", rowindex).Tag = dt.Rows(0)("Sch_Id")
+                frm.DGV2.Item("dgvSname", rowindex).Value = dt.Rows(0)("Sch_Name")
+                frm.DGV2.Item("dgvSname", rowindex).Tag = dt.Rows(0)("Sch_Id")
                 ' The imported schedule is found by the value in the grid's first column. If
                 ' it isn't found, the result stays 4.
                 r = dsImport.Tables("Schedules").Select(" Sch_Id=" & frm.DGV2.Item(0, rowindex).Value)

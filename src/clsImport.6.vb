@@ -60,7 +60,7 @@ Partial Public Class clsImport
                                 strQuery = ""
                             Else
                                 'Update the Record
-                                intEId = Val(frm.DGV2.Item("dgvSName", rw).Tag & "")
+                                intEId = Val(frm.DGV2.Item("dgvSname", rw).Tag & "")
                                 ' Val gives 0 when the Tag is empty, so the update and deletes
                                 ' then target Sch_Id=0.
                                 strQuery = "update SchedulerMaster set Sch_Name=?," & _

@@ -36,7 +36,7 @@ Partial Public Class clsImport
                                             {"TextBox", "Import As"}, _
                                             {"ColSelect", "Advance"}, {"ColSelect", "Exchange"}, {"ColSelect", "Expense"}, {"ColSelect", "Appointment"}}
 
-            Dim columnDetails123(,) As String = {{"dgvId", "65"}, {"dgvName", "95"}, {"dgvexist", "90"}, {"dgvStatus", "65"}, {"dgvAction", "80"}, _
+            Dim columnDetails123(,) As String = {{"dgvId", "65"}, {"dgvName", "95"}, {"dgvExist", "90"}, {"dgvStatus", "65"}, {"dgvAction", "80"}, _
                                             {"dgvSname", "95"}, {"dgvAdvance", "65"}, {"dgvExchange", "65"}, {"dgvExpense", "65"}, {"dgvAppointment", "70"}}
 
             ModCommon.addColumns(DirectCast(frm.DGV2, DataGridView), columnNames123, columnDetails123)

@@ -48,9 +48,9 @@ Partial Public Class clsScheduler
                         mfrm.TCSchedule.SelectedIndex = 3
                         d.focus()
                         Exit Function
-                    ElseIf Trim(d.Item("dgvCoLSeatNo", i).value & "").Length > 50 Then
+                    ElseIf Trim(d.Item("dgvColSeatNo", i).value & "").Length > 50 Then
                         ShowMessage("Seat number cannot be more than 50 characters.", "Flight")
-                        d.currentcell = d.Item("dgvCoLSeatNo", i)
+                        d.currentcell = d.Item("dgvColSeatNo", i)
                         mfrm.TCSchedule.SelectedIndex = 3
                         d.focus()
                         Exit Function

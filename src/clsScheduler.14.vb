@@ -44,7 +44,7 @@ Partial Public Class clsScheduler
             Dim dgv = mfrm.dgvAppointment()
             Dim icnt As Integer
             For icnt = 0 To dgv.Rows.count - 1
-                If Trim(dgv.Item("dgvColLocation", icnt).Value & "") <> "" Or IsDate(dgv.Item("dgvColDate", icnt).Value & "") = True Or Trim(dgv.Item("dgvColMeetingWith", icnt).Value & "") <> "" Or Trim(dgv.Item("dgvColTelno", icnt).Value & "") <> "" Or Trim(dgv.Item("dgvColMobileNo", icnt).Value & "") <> "" Or Trim(dgv.Item("dgvColCompany", icnt).Value & "") <> "" Or Trim(dgv.Item("dgvColSubject", icnt).Value & "") <> "" Then
+                If Trim(dgv.Item("dgvColLocation", icnt).Value & "") <> "" Or IsDate(dgv.Item("dgvColDate", icnt).Value & "") = True Or Trim(dgv.Item("dgvColMeetingWith", icnt).Value & "") <> "" Or Trim(dgv.Item("dgvColTelNo", icnt).Value & "") <> "" Or Trim(dgv.Item("dgvColMobileNo", icnt).Value & "") <> "" Or Trim(dgv.Item("dgvColCompany", icnt).Value & "") <> "" Or Trim(dgv.Item("dgvColSubject", icnt).Value & "") <> "" Then
                     ' A location counts only through the cell's Tag holding a positive number;
                     ' typed text alone fails, and a non-numeric Tag reads as 0.
                     If Val(dgv.Item("dgvColLocation", icnt).tag & "") <= 0 Then

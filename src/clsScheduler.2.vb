@@ -40,7 +40,7 @@ Partial Public Class clsScheduler
                                                 {"dgvColAirLine", "100"},
                                                 {"dgvColPNRNo", "80"},
                                                 {"dgvColFlightNo", "80"},
-                                                {"dgvCoLSeatNo", "80"},
+                                                {"dgvColSeatNo", "80"},
                                                 {"dgvColDepDate", "115"},
                                                 {"dgvColArrDate", "115"},
                                                 {"dgvColDOM", "105"},

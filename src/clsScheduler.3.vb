@@ -92,7 +92,7 @@ Partial Public Class clsScheduler
                 dtab = New DataTable
                 cmd.Fill(dtab)
                 cmd.Dispose()
-                LoadComboBox(mfrm.dgvFlight.columns("dgvColAirline"), dtab, ArrAirline, True, True)
+                LoadComboBox(mfrm.dgvFlight.columns("dgvColAirLine"), dtab, ArrAirline, True, True)
                 dtab.Dispose()
             End If
 

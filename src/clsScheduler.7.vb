@@ -86,7 +86,7 @@ Partial Public Class clsScheduler
                         strsql = "insert into HotelDetail (SchH_Id,SchH_Schid,SchH_HotelId," & _
                            "SchH_Address,SchH_TelNo,SchH_CommId,SchH_RTypeId,SchH_Rate,"
                         If IsDate(.item("dgvColCheckIn", LVCount).value & "") Then strsql &= "SchH_CheckIn,"
-                        If IsDate(.item("dgvColcheckOut", LVCount).value & "") Then strsql &= "SchH_CheckOut,"
+                        If IsDate(.item("dgvColCheckOut", LVCount).value & "") Then strsql &= "SchH_CheckOut,"
                         strsql &= "ModifiedBy,ModifiedDate) values(" & _
                                  lngmaxId & "," & _
                                  lngRecordId & "," & _

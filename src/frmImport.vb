@@ -331,7 +331,7 @@ Public Class frmImport
 
                     Case Windows.Forms.DialogResult.Yes
                         DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).ReadOnly = True
-                        DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).Value = DGV2.Item("dgvname", DGV2.CurrentCell.RowIndex).Value
+                        DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).Value = DGV2.Item("dgvName", DGV2.CurrentCell.RowIndex).Value
                         DGV2.Item("dgvAction", DGV2.CurrentCell.RowIndex).Value = "Overwrite"
 
                         DGV2.Item("dgvAdvance", DGV2.CurrentCell.RowIndex).Value = True
@@ -410,7 +410,7 @@ Public Class frmImport
 
                     Case Windows.Forms.DialogResult.Yes
                         DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).ReadOnly = True
-                        DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).Value = DGV2.Item("dgvname", DGV2.CurrentCell.RowIndex).Value
+                        DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).Value = DGV2.Item("dgvName", DGV2.CurrentCell.RowIndex).Value
                         DGV2.Item("dgvAction", DGV2.CurrentCell.RowIndex).Value = "Overwrite"
 
                         DGV2.Item("dgvAdvance", DGV2.CurrentCell.RowIndex).Value = True
@@ -455,7 +455,7 @@ Public Class frmImport
         ' one. The first such row stops the loop and opens its name cell for editing.
         For intRowCount = 0 To DGV2.Rows.Count - 1
 
-            If Trim(DGV2.Item("dgvexist", intRowCount).Value = "Yes") And Trim(DGV2.Item("dgvAction", intRowCount).Value) = "Create New" Then
+            If Trim(DGV2.Item("dgvExist", intRowCount).Value = "Yes") And Trim(DGV2.Item("dgvAction", intRowCount).Value) = "Create New" Then
 
                 If Trim(DGV2.Item("dgvSname", intRowCount).Value) = Trim(DGV2.Item("dgvName", intRowCount).Value) Then
                     blnFlag = True
@@ -623,7 +623,7 @@ Public Class frmImport
             Select Case DGV2.CurrentCell.OwningColumn.Name
                 Case "dgvAction"
                     ' The second argument is True when the dgvexist cell reads "No".
-                    ObjCls.LoadAction(DGV2.CurrentCell, DGV2.Item("dgvexist", DGV2.CurrentCell.RowIndex).Value = "No")
+                    ObjCls.LoadAction(DGV2.CurrentCell, DGV2.Item("dgvExist", DGV2.CurrentCell.RowIndex).Value = "No")
             End Select
 
         Catch ex As Exception
@@ -726,7 +726,7 @@ Public Class frmImport
 
                 ' Overwrite keeps the existing schedule's name from dgvname and locks it.
                 DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).ReadOnly = True
-                DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).Value = DGV2.Item("dgvname", DGV2.CurrentCell.RowIndex).Value
+                DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).Value = DGV2.Item("dgvName", DGV2.CurrentCell.RowIndex).Value
 
                 DGV2.Item("dgvAdvance", DGV2.CurrentCell.RowIndex).Value = True
                 DGV2.Item("dgvExpense", DGV2.CurrentCell.RowIndex).Value = True

@@ -236,9 +236,9 @@ Public Class frmMasterList
 
             DVC = New DataGridViewTextBoxColumn
             With DVC
-                .Name = "dgvColid"
+                .Name = "dgvColId"
                 .Visible = False
-                .Width = 0
+                .Width = .MinimumWidth
             End With
             dgv.Columns.Add(DVC)
 

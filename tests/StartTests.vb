@@ -1,4 +1,4 @@
-Imports Main = Global.TripTotal.My.MyProject
+Imports Main = TripTotal.My.MyProject
 
 ''' <summary>The start: trial check, splash, activation dialog, first-run setup, main window.</summary>
 <Collection("UI")>
@@ -38,10 +38,11 @@ Public Class StartTests
             Assert.Equal(1L, Ui.Scalar("select count(*) from EmployeeMaster where Emp_Name='Asha Rao' and Emp_IsDefault=-1"))
             Assert.Equal(1L, Ui.Scalar("select count(*) from CurrencyMaster where Curr_Name='EUR' and Curr_IsDefault=-1"))
             frm.Dispose()
+            ui.Seen.Clear()
 
             Dim again = StartProgram(ui)
             Assert.True(again.Visible)
-            Assert.DoesNotContain(ui.Seen, Function(s) s.Contains("Email"))
+            Assert.DoesNotContain(ui.Seen, Function(s) s.StartsWith("Personal Information"))
             Assert.Equal("Asha Rao", again.CmbEmployee.Text)
             Assert.Equal("EUR", again.CmbBaseCurrency.Text)
             Assert.False(ui.TimedOut)
@@ -58,7 +59,7 @@ Public Class StartTests
                                            f.TxtCurrency.Text = "EUR"
                                            ui.Answer(Of TripTotal.frmMessage)(Sub(m)
                                                                                   refused = m.LblMessage.Text.Contains("name")
-                                                                                  m.Ok_Button.PerformClick()
+                                                                                  m.Cancel_Button.PerformClick()
                                                                               End Sub)
                                            f.OK_Button.PerformClick()
                                            Assert.True(f.Visible)

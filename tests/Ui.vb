@@ -12,8 +12,7 @@ Public Class Ui
     Private ReadOnly mAnswers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private ReadOnly mSeen As New List(Of String)
     Private WithEvents mTimer As New System.Windows.Forms.Timer With {.Interval = 100}
-    Private ReadOnly mWatchdog As System.Threading.Timer
-    Private mContext As SynchronizationContext
+    Private ReadOnly mDeadline As Date
     Public Shared Folder As String
 
     ''' <summary>A fresh install: a new working folder, no registry keys and no licence file.</summary>
@@ -28,16 +27,14 @@ Public Class Ui
 
     ''' <summary>Every test ends in this many seconds: then the open forms are closed.</summary>
     Public Sub New(Optional ByVal seconds As Integer = 120)
-        WindowsFormsSynchronizationContext.AutoInstall = True
-        If SynchronizationContext.Current Is Nothing Then SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        mContext = SynchronizationContext.Current
+        mDeadline = Now.AddSeconds(seconds)
         mTimer.Start()
-        mWatchdog = New System.Threading.Timer(Sub() mContext.Post(Sub() TimeUp(), Nothing), Nothing, seconds * 1000, Timeout.Infinite)
     End Sub
 
     Public TimedOut As Boolean
 
     Private Sub TimeUp()
+        If TimedOut Then Return
         TimedOut = True
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
@@ -45,9 +42,9 @@ Public Class Ui
     End Sub
 
     ''' <summary>When a form of type T (or a message box with that text) opens modal, run the action.</summary>
-    Public Sub Answer(Of T As Form)(ByVal act As Action(Of T), Optional ByVal when As Func(Of T, Boolean) = Nothing)
+    Public Sub Answer(Of T As Form)(ByVal act As Action(Of T), Optional ByVal pWhen As Func(Of T, Boolean) = Nothing)
         mAnswers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
-            Function(f) TypeOf f Is T AndAlso (when Is Nothing OrElse when(DirectCast(f, T))),
+            Function(f) TypeOf f Is T AndAlso (pWhen Is Nothing OrElse pWhen(DirectCast(f, T))),
             Sub(f) act(DirectCast(f, T))))
     End Sub
 
@@ -66,6 +63,7 @@ Public Class Ui
     End Property
 
     Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
+        If Now > mDeadline Then TimeUp()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse Not f.Visible OrElse f.Tag Is "answered" Then Continue For
             For Each a In mAnswers
@@ -73,7 +71,8 @@ Public Class Ui
                     mAnswers.Remove(a)
                     f.Tag = "answered"
                     mSeen.Add(AllText(f))
-                    a.Value(f)
+                    ' Run after this tick returns, so a dialog that the action opens is answered too.
+                    f.BeginInvoke(a.Value, f)
                     Return
                 End If
             Next
@@ -88,9 +87,9 @@ Public Class Ui
         Return s
     End Function
 
-    Public Shared Function FindButton(ByVal c As Control, ByVal pText As String) As ButtonBase
+    Public Shared Function FindButton(ByVal c As Control, ByVal pText As String) As Button
         For Each child As Control In c.Controls
-            If TypeOf child Is ButtonBase AndAlso child.Visible AndAlso child.Text.Replace("&", "") = pText Then Return child
+            If TypeOf child Is Button AndAlso child.Visible AndAlso child.Text.Replace("&", "") = pText Then Return child
             Dim b = FindButton(child, pText)
             If b IsNot Nothing Then Return b
         Next
@@ -100,6 +99,7 @@ Public Class Ui
     ''' <summary>Runs the UI's message loop until the condition holds or the time is up.</summary>
     Public Sub WaitFor(ByVal cond As Func(Of Boolean))
         While Not cond() AndAlso Not TimedOut
+            If Now > mDeadline Then TimeUp()
             Application.DoEvents()
             Thread.Sleep(20)
         End While
@@ -116,7 +116,6 @@ Public Class Ui
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mTimer.Stop()
-        mWatchdog.Dispose()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
