@@ -109,4 +109,24 @@ Partial Public Class frmSchedule
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opening the list marks a mouse pick, so choosing "<Add New>" from it adds a currency.
+    ''' </summary>
+    Private Sub CmbBaseCurrency_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbBaseCurrency.DropDown
+        mDropDown = True
+    End Sub
+
+    Private Sub CmbBaseCurrency_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbBaseCurrency.KeyDown
+        Try
+            If e.KeyValue = Keys.Up Or e.KeyValue = Keys.Down Then
+                ' Arrow keys clear the flag so stepping past index 0 does not trigger an add.
+                mDropDown = False
+            ElseIf e.KeyValue = Keys.Enter Then
+                CmbBaseCurrency_Leave(sender, Nothing)
+            End If
+        Catch ex As Exception
+            ShowMessage(ex.Message, "Warning")
+        End Try
+    End Sub
+
 End Class

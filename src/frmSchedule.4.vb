@@ -275,8 +275,9 @@ Partial Public Class frmSchedule
             ' If the constructor ended before ObjCls was created, this line throws and the message
             ' box below is shown.
             If ObjCls.DataChange Then
-                ' Only an OK result goes on to save. Any other answer keeps the form open.
-                If ShowMessage("Do you want to save the changes you have made?", "YesNoExit") = DialogResult.OK Then
+                ' Yes saves and closes, No closes without saving, Cancel keeps the form open.
+                Dim Answer As DialogResult = ShowMessage("Do you want to save the changes you have made?", "YesNoExit")
+                If Answer = DialogResult.OK Then
                     If Not ObjCls.SaveTransaction(False, False) Then
                         ' If the save fails, the form stays open so no changes are lost.
                         e.Cancel = True
@@ -284,6 +285,8 @@ Partial Public Class frmSchedule
                         ' The connection is released only when closing actually goes ahead.
                         AccessConn = Nothing
                     End If
+                ElseIf Answer = DialogResult.Cancel Then
+                    AccessConn = Nothing
                 Else
                     e.Cancel = True
                 End If

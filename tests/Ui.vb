@@ -37,6 +37,7 @@ Public Class Ui
         If TimedOut Then Return
         TimedOut = True
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal Then mSeen.Add("unanswered: " & AllText(f))
             f.Close()
         Next
     End Sub
@@ -48,7 +49,8 @@ Public Class Ui
             Sub(f) act(DirectCast(f, T))))
     End Sub
 
-    ''' <summary>Clicks the button with this text on the next modal form whose text or labels hold pText.</summary>
+    ''' <summary>Clicks the button with this text on the next modal form whose text or labels hold pText
+    ''' (a message box of MsgBox draws its text, so it is matched by its button alone).</summary>
     Public Sub Click(ByVal pButtonText As String, Optional ByVal pText As String = "")
         mAnswers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
             Function(f) AllText(f).Contains(pText) AndAlso FindButton(f, pButtonText) IsNot Nothing,
@@ -119,5 +121,6 @@ Public Class Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
+        If TimedOut Then Throw New TimeoutException(String.Join(" || ", mSeen))
     End Sub
 End Class
