@@ -10,10 +10,10 @@ Partial Public Class clsScheduler
             ValidateExpenceDetail = False
             With mfrm.dgvExpense
                 For intI As Integer = 0 To .Rows.Count - 1
-                    If Trim(.Item("dgvColDesc", intI).Value & "") = "" Or Trim(.Item("dgvColRemark", intI).Value & "") = "" Or _
-                    Trim(.Item("dgvColCategory", intI).Value & "") = "" Or Trim(.Item("dgvColPymtMode", intI).Value & "") = "" Or _
+                    If Trim(.Item("dgvColDesc", intI).Value & "") <> "" Or Trim(.Item("dgvColRemark", intI).Value & "") <> "" Or _
+                    Trim(.Item("dgvColCategory", intI).Value & "") <> "" Or Trim(.Item("dgvColPymtMode", intI).Value & "") <> "" Or _
                     NumberExit(.Item("dgvColAmount", intI).Value & "") Or NumberExit(.Item("dgvColExRate", intI).Value & "") Or _
-                    Trim(.Item("dgvColCurrency", intI).Value & "") = "" Or IsDate(.Item("dgvColDate", intI).Value & "") = False Then
+                    Trim(.Item("dgvColCurrency", intI).Value & "") <> "" Or IsDate(.Item("dgvColDate", intI).Value & "") = True Then
                         ' Only the first failing cell of the first failing row is reported.
                         ' The checks run in order: description, date, category, payment mode,
                         ' amount, currency, exchange rate.

@@ -186,6 +186,15 @@ Partial Public Class clsScheduler
                 If dSData.Tables("dgvAppointment").Rows.Count > 0 Then mfrm.dgvAppointment.Rows.AddCopies(0, dSData.Tables("dgvAppointment").Rows.Count)
                 If dSData.Tables("dgvVReport").Rows.Count > 0 Then mfrm.dgvVReport.Rows.AddCopies(0, dSData.Tables("dgvVReport").Rows.Count)
                 mfrm.blnExecute = True
+                ' Mono never marks a row Displayed, so RowStateChanged does not fill the rows there;
+                ' each row is filled from its table here (RowStateChanged skips a filled row).
+                For I As Integer = 0 To dSData.Tables("dgvAdvance").Rows.Count - 1 : GetCellData_Advance(I) : Next
+                For I As Integer = 0 To dSData.Tables("dgvExchange").Rows.Count - 1 : GetCellData_Exchange(I) : Next
+                For I As Integer = 0 To dSData.Tables("dgvExpense").Rows.Count - 1 : GetCellData_Expense(I) : Next
+                For I As Integer = 0 To dSData.Tables("dgvFlight").Rows.Count - 1 : GetCellData_Flight(I) : Next
+                For I As Integer = 0 To dSData.Tables("dgvHotel").Rows.Count - 1 : GetCellData_Hotel(I) : Next
+                For I As Integer = 0 To dSData.Tables("dgvAppointment").Rows.Count - 1 : GetCellData_Appointment(I) : Next
+                For I As Integer = 0 To dSData.Tables("dgvVReport").Rows.Count - 1 : GetCellData_Report(I) : Next
                 ' blnLoad is cleared before the summaries are recalculated, so they do not run in
                 ' the loading state.
                 blnLoad = False

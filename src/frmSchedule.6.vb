@@ -45,7 +45,7 @@ Partial Public Class frmSchedule
                             If sender.CurrentCell.OwningColumn.Name = "dgvColPymtMode" Or sender.CurrentCell.OwningColumn.Name = "dgvColAmount" Or sender.CurrentCell.OwningColumn.Name = "dgvColCurrency" Then
                                 ' Only payment mode 7 adjusts cash on hand; other modes are
                                 ' cleared without an adjustment.
-                                If ObjCls.GetDoubleValue(sender.Item("dgvColPymtMode", sender.CurrentCell.RowIndex).Value, 2) = 7 Then
+                                If ObjCls.GetDoubleValue(sender.Item("dgvColPymtMode", sender.CurrentCell.RowIndex).Tag, 2) = 7 Then
                                     If ObjCls.GetDoubleValue(sender.Item("dgvColAmount", sender.CurrentCell.RowIndex).Value, 2) <> 0 And Val(sender.Item("dgvColCurrency", sender.CurrentCell.RowIndex).Tag & "") > 0 Then
                                         ObjCls.ResetCOHGrid(Val(sender.Item("dgvColCurrency", sender.CurrentCell.RowIndex).Tag & ""), sender.item("dgvColCurrency", sender.CurrentCell.RowIndex).Value, ObjCls.GetDoubleValue(sender.Item("dgvColAmount", sender.CurrentCell.RowIndex).Value, 2))
                                     End If
