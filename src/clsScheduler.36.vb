@@ -31,10 +31,10 @@ Partial Public Class clsScheduler
                     ' IndexOf compares with Equals, so the tag must be of the same type as the
                     ' ArrLocation entries. On no match it returns -1, which leaves the combo with
                     ' nothing selected.
-                    FM.CmbLocation.SelectedIndex = Array.IndexOf(ArrLocation, mfrm.dgvAppointment.Item("dgvColLocation", RowIndex).Tag)
+                    FM.CmbLocation.SelectedIndex = Array.IndexOf(ArrLocation, CInt(mfrm.dgvAppointment.Item("dgvColLocation", RowIndex).Tag))
                 End If
                 If Val(mfrm.dgvAppointment.Item("dgvColCompany", RowIndex).Tag & "") > 0 Then
-                    FM.CmbCompany.SelectedIndex = Array.IndexOf(Arrcompany, mfrm.dgvAppointment.Item("dgvColCompany", RowIndex).Tag)
+                    FM.CmbCompany.SelectedIndex = Array.IndexOf(Arrcompany, CInt(mfrm.dgvAppointment.Item("dgvColCompany", RowIndex).Tag))
                 End If
                 If IsDate(mfrm.dgvAppointment.Item("dgvColDate", RowIndex).value) Then
                     FM.DTPDate.Value = mfrm.dgvAppointment.Item("dgvColDate", RowIndex).value

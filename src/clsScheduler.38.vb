@@ -36,8 +36,8 @@ Partial Public Class clsScheduler
                     ' Tag holds the stored id. Appending "" turns an empty Tag into text, so Val
                     ' yields 0 and nothing is selected. An id no longer in the list gives IndexOf
                     ' -1, which clears the selection.
-                    If Val(.Item("dgvColLocation", RowIndex).Tag & "") > 0 Then Frm.CmbLocation.SelectedIndex = Array.IndexOf(ArrLocation, .Item("dgvColLocation", RowIndex).Tag)
-                    If Val(.Item("dgvColCompany", RowIndex).Tag & "") > 0 Then Frm.CmbCompany.SelectedIndex = Array.IndexOf(Arrcompany, .Item("dgvColCompany", RowIndex).Tag)
+                    If Val(.Item("dgvColLocation", RowIndex).Tag & "") > 0 Then Frm.CmbLocation.SelectedIndex = Array.IndexOf(ArrLocation, CInt(.Item("dgvColLocation", RowIndex).Tag))
+                    If Val(.Item("dgvColCompany", RowIndex).Tag & "") > 0 Then Frm.CmbCompany.SelectedIndex = Array.IndexOf(Arrcompany, CInt(.Item("dgvColCompany", RowIndex).Tag))
 
                     If IsDate(.Item("dgvColDate", RowIndex).value) Then
                         Frm.DTPDate.Value = .Item("dgvColDate", RowIndex).value
