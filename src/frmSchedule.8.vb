@@ -134,6 +134,8 @@ Partial Public Class frmSchedule
             ObjCls.FillComboBox(strMaster)
             arrIds = GridComboIds(strColumn, strMaster)
             If Array.IndexOf(arrIds, intSelect) < 0 Then Exit Sub
+            ' As ShowVisitReport does: a value for the new row gets a row of its own first.
+            If dgv.Rows(intRow).IsNewRow Then dgv.Rows.Add()
             dgv.Item(strColumn, intRow).Tag = intSelect
             dgv.Item(strColumn, intRow).Value = dgv.Columns(strColumn).Items(Array.IndexOf(arrIds, intSelect))
         Catch ex As Exception

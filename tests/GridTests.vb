@@ -318,4 +318,30 @@ Public Class GridTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AddNewInAGridListAddsTheEntryAndChoosesIt()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            frm.TCSchedule.SelectedIndex = 3
+            Dim g = frm.dgvFlight
+            g.Focus()
+            g.CurrentCell = g.Item("dgvColFrom", 0)
+            g.BeginEdit(True)
+            Dim cmb = DirectCast(g.EditingControl, ComboBox)
+            ui.Answer(Of DEntryMaster)(Sub(f)
+                                           f.TxtName.Text = "Bergen"
+                                           f.OK_Button.PerformClick()
+                                       End Sub)
+            ' The list is dropped and "<Add New>" picked.
+            GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(cmb, {EventArgs.Empty})
+            cmb.SelectedIndex = 0
+            Dim newId = Id("select Prm_Id from ParameterMaster where Prm_Name='Bergen' and Prm_PrmGId=6")
+            Assert.Equal("Bergen", g.Item("dgvColFrom", 0).Value)
+            Assert.Equal(newId.ToString(), g.Item("dgvColFrom", 0).Tag & "")
+            Dim fromColumn As Object = g.Columns("dgvColFrom")
+            Assert.True(fromColumn.Items.IndexOf("Bergen") > 0)
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
 End Class
