@@ -28,9 +28,9 @@ Partial Public Class clsScheduler
             '*********************************************
             If RowIndex < mfrm.dgvAppointment.rows.count Then
                 If Val(mfrm.dgvAppointment.Item("dgvColLocation", RowIndex).Tag & "") > 0 Then
-                    ' IndexOf compares with Equals, so the tag must be of the same type as the
-                    ' ArrLocation entries. On no match it returns -1, which leaves the combo with
-                    ' nothing selected.
+                    ' IndexOf compares with Equals, so the tag (text on a loaded row) is made an
+                    ' Integer like the ArrLocation entries. On no match it returns -1, which leaves
+                    ' the combo with nothing selected.
                     FM.CmbLocation.SelectedIndex = Array.IndexOf(ArrLocation, CInt(mfrm.dgvAppointment.Item("dgvColLocation", RowIndex).Tag))
                 End If
                 If Val(mfrm.dgvAppointment.Item("dgvColCompany", RowIndex).Tag & "") > 0 Then

@@ -344,4 +344,27 @@ Public Class GridTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AmountCellsTakeOnlyNumbers()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            frm.TCSchedule.SelectedIndex = 0
+            Dim g = frm.DGVAdvance
+            Dim press = Function(pColumn As String, pKey As Char) As Boolean
+                            g.Focus()
+                            g.CurrentCell = g.Item(pColumn, 0)
+                            g.BeginEdit(True)
+                            Dim e As New KeyPressEventArgs(pKey)
+                            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g.EditingControl, {e})
+                            g.CancelEdit()
+                            g.EndEdit()
+                            Return e.Handled
+                        End Function
+            Assert.True(press("dgvColAmount", "x"c))
+            Assert.False(press("dgvColAmount", "7"c))
+            Assert.False(press("dgvColRemark", "x"c))
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
 End Class
