@@ -63,7 +63,7 @@ Public Class frmFind
                             .Name = DTData.Columns(i).ColumnName
                             .AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                             If Val(arrWidth(i - 1)) = 0 Then .visible = False
-                            .Width = Val(arrWidth(i - 1))
+                            .Width = Math.Max(Val(arrWidth(i - 1)), .MinimumWidth)
                             .ReadOnly = True
                         End With
                         .Columns.Add(objColParm)

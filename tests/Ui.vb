@@ -34,11 +34,12 @@ Public Class Ui
     Public TimedOut As Boolean
 
     Private Sub TimeUp()
-        If TimedOut Then Return
         TimedOut = True
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.Modal Then mSeen.Add("unanswered: " & AllText(f))
-            f.Close()
+            If f.Modal AndAlso f.Visible Then
+                mSeen.Add("unanswered: " & AllText(f))
+                f.DialogResult = DialogResult.Cancel
+            End If
         Next
     End Sub
 
