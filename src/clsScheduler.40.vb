@@ -95,7 +95,7 @@ Partial Public Class clsScheduler
                 sSQL = sSQL & " 0 AS Ctg9Amount, "
             End If
             If RSCtg.Rows.Count > 9 Then
-                sSQL = sSQL & " IIF(ExpD_CtgPrmId=" & RSCtg.Rows(8).Item("Prm_Id") & ",ExpD_Amount/ExpD_CurrRate,0) AS Ctg10Amount, "
+                sSQL = sSQL & " IIF(ExpD_CtgPrmId=" & RSCtg.Rows(9).Item("Prm_Id") & ",ExpD_Amount/ExpD_CurrRate,0) AS Ctg10Amount, "
             Else
                 sSQL = sSQL & " 0 AS Ctg10Amount, "
             End If
@@ -153,7 +153,7 @@ Partial Public Class clsScheduler
 
                 ' PrmCtgCount carries the full category count K, while only the first nine
                 ' categories get a caption from the loop below.
-                ReDim objParam(K + 1)
+                ReDim objParam(Math.Min(K, 10) + 1)
                 objParam(0) = New ReportParameter("PrmCtgCount", CStr(K), False)
                 For I = 0 To RSCtg.Rows.Count - 1
                     If I < 9 Then
@@ -167,7 +167,7 @@ Partial Public Class clsScheduler
                 sSQL = IIf(mfrm.chkCash.checked, "False", "True")
                 objParam(I + 1) = New ReportParameter("PrmShowSummary", sSQL, False)
                 If K >= 10 Then
-                    objParam(10) = New ReportParameter("PrmCtg10Caption", "Others", False)
+                    objParam(11) = New ReportParameter("PrmCtg10Caption", "Others", False)
                 End If
                 rptviewer.RptViewer.LocalReport.SetParameters(objParam)
 
@@ -233,6 +233,7 @@ Partial Public Class clsScheduler
                 rptviewer.RptViewer.LocalReport.DataSources.Add(New ReportDataSource("DataDataSet_Advance", RSData.Tables("Advance")))
                 rptviewer.RptViewer.LocalReport.DataSources.Add(New ReportDataSource("DataDataSet_CustomerList", RSData.Tables("CustomerList")))
 
+                rptviewer.RptViewer.RefreshReport()
                 rptviewer.RptViewer.ZoomMode = ZoomMode.Percent
                 rptviewer.RptViewer.ZoomPercent = 110
                 rptviewer.Text = "TripTotal - Advance Details"
