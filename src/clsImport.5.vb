@@ -13,7 +13,7 @@ Partial Public Class clsImport
                     ' Excluding the row's own SCH_ID, read from the name cell's Tag, lets an
                     ' updated schedule keep its name. "CREATE NEW" uses 0 so every stored name
                     ' counts; an empty Tag also gives 0.
-                    cmd.CommandText = "Select 'x' from SchedulerMaster where Sch_Name=?" & " AND SCH_ID<>" & IIf(Trim(frm.DGV2.Item("dgvAction", row).Value.ToString.ToUpper & "") = "CREATE NEW", 0, Val(frm.DGV2.Item("dgvSName", row).Tag & ""))
+                    cmd.CommandText = "Select 'x' from SchedulerMaster where Sch_Name=?" & " AND SCH_ID<>" & IIf(Trim(frm.DGV2.Item("dgvAction", row).Value.ToString.ToUpper & "") = "CREATE NEW", 0, Val(frm.DGV2.Item("dgvSname", row).Tag & ""))
                     cmd.Parameters.Clear()
                     cmd.Parameters.AddWithValue("@Sch_Name", Trim(frm.DGV2.Item("dgvSname", row).Value))
                     cmd.Connection = AccessConn

@@ -306,8 +306,8 @@ Public Class frmImport
                 ObjImp.ShowDialog(Me)
 
                 ' OK sets the action to "Create New" and leaves an empty, editable name. Yes sets
-                ' "Overwrite" with the existing name, locked. Abort clears the name and unticks
-                ' and locks the four parts. Cancel changes nothing.
+                ' "Overwrite" with the existing name, locked. Abort sets "Skip", clears the name
+                ' and unticks and locks the four parts. Cancel changes nothing.
                 Select Case ObjImp.DialogResult
                     Case Windows.Forms.DialogResult.OK
 
@@ -349,6 +349,7 @@ Public Class frmImport
                     Case Windows.Forms.DialogResult.Abort
                         DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).ReadOnly = True
                         DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).Value = ""
+                        DGV2.Item("dgvAction", DGV2.CurrentCell.RowIndex).Value = "Skip"
 
                         DGV2.Item("dgvAdvance", DGV2.CurrentCell.RowIndex).Value = False
                         DGV2.Item("dgvExpense", DGV2.CurrentCell.RowIndex).Value = False
@@ -428,6 +429,7 @@ Public Class frmImport
                     Case Windows.Forms.DialogResult.Abort
                         DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).ReadOnly = True
                         DGV2.Item("dgvSname", DGV2.CurrentCell.RowIndex).Value = ""
+                        DGV2.Item("dgvAction", DGV2.CurrentCell.RowIndex).Value = "Skip"
 
                         DGV2.Item("dgvAdvance", DGV2.CurrentCell.RowIndex).Value = False
                         DGV2.Item("dgvExpense", DGV2.CurrentCell.RowIndex).Value = False
