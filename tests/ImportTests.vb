@@ -99,8 +99,13 @@ Public Class ImportTests
             Dim tts As String = MakeTts("trips.tts", TripsXml("2026-03-06T00:00:00", "JPY", "500"))
             OkBox(ui, "2 Schedule(s) imported successfully.")
             Import(ui, frm, Sub(f)
-                                ' The user types the file's path into the box.
-                                f.txtfile.Text = tts
+                                ' The user browses for the file: types its name in the dialog and opens it.
+                                ui.Answer(Of Form)(Sub(d)
+                                                       d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = tts
+                                                       Ui.FindButton(d, "Open").PerformClick()
+                                                   End Sub, Function(d) Ui.FindButton(d, "Open") IsNot Nothing)
+                                f.btnopen.PerformClick()
+                                Assert.Equal(tts, f.txtfile.Text)
                                 f.btnnext.PerformClick()
                                 Assert.Equal(2, f.DGV1.Rows.Count)
                                 Assert.Equal("Tokyo Visit", f.DGV1.Item("dgvName", 1).Value)
