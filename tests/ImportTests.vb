@@ -53,7 +53,7 @@ Public Class ImportTests
         Return file
     End Function
 
-    ''' <summary>Opens Import from the Schedule menu; pSteps drives frmImport, which must close with OK.</summary>
+    ''' <summary>Opens Import from the Schedule menu; pSteps drives frmImport and must leave it closed (Finish or Cancel).</summary>
     Private Sub Import(ByVal ui As Ui, ByVal frm As TripTotal.frmSchedule, ByVal pSteps As Action(Of TripTotal.frmImport))
         Dim closed As Boolean, failed As Exception = Nothing
         ' The drive of the fixed temporary file C:\tt.temp: MONO_IOMAP makes it the folder "C:"
