@@ -252,6 +252,15 @@ Partial Public Class frmSchedule
         End Try
     End Sub
 
+    Private Sub HelpToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripButton.Click
+        mnuContents.PerformClick()
+    End Sub
+
+    Private Sub TsmCheckforUpdates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmCheckforUpdates.Click
+        Dim objUpdate As New clsUpdate
+        objUpdate.Show(Me)
+    End Sub
+
     ''' <summary>
     ''' The wait cursor is reset in Finally, so it is restored even when a failed save exits early.
     ''' </summary>
