@@ -20,6 +20,8 @@ Public Class frmFind
                     ' AllowUserToAddRows is True, so the grid gets DV.Count empty rows. Cell
                     ' values are filled later by RowStateChanged, only when each row is displayed.
                     .Rows.AddCopies(0, DV.Count)
+                    ' Mono never marks a row Displayed, so each row is filled here as well.
+                    For I As Integer = 0 To DV.Count - 1 : GetCellData(I) : Next
                 End If
                 lblSelect.Text = CStr(DV.Count) & " Schedule(s) found."
                 ' Removes the placeholder row again, leaving exactly DV.Count rows.

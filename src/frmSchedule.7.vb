@@ -40,7 +40,9 @@ Partial Public Class frmSchedule
         ' sorts. Row index 4 shows 5. Index -1 is the header row and is skipped.
         If e.RowIndex >= 0 And e.ColumnIndex = 0 Then
             If sender.item(e.ColumnIndex, e.RowIndex) Is Nothing Then Exit Sub
-            sender.item(e.ColumnIndex, e.RowIndex).value = e.RowIndex + 1
+            ' Written only when it differs: under Mono every write repaints the cell, which would
+            ' paint again without end.
+            If sender.item(e.ColumnIndex, e.RowIndex).value <> e.RowIndex + 1 Then sender.item(e.ColumnIndex, e.RowIndex).value = e.RowIndex + 1
         End If
     End Sub
     ''' <summary>
