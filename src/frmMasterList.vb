@@ -388,7 +388,7 @@ Public Class frmMasterList
                                 strCommand = "Delete from CurrencyMaster where Curr_Id=" & intId
                             Case "Parameter"
 
-                                If Trim((dgvList.Item("dgvColName", dgvList.CurrentCell.RowIndex).Tag) & "") = "False" Then
+                                If Trim(DTList.Rows(dgvList.CurrentCell.RowIndex).Item("Prm_Editable") & "") = "False" Then
                                     ShowMessage("You cannot delete system parameters.", "Warning")
                                     Exit Function
                                 End If
@@ -488,8 +488,8 @@ Public Class frmMasterList
 
             ' Cells are filled lazily, the first time a row is displayed. Column 2 still being
             ' Nothing marks a row not yet filled, so each row is read from DTList only once per
-            ' load.
-            If e.StateChanged = DataGridViewElementStates.Displayed Then
+            ' load. Mono reports Displayed together with Visible in one event.
+            If (e.StateChanged And DataGridViewElementStates.Displayed) = DataGridViewElementStates.Displayed Then
                 If e.Row.Index > -1 And e.Row.Index < sender.rows.count Then
                     If sender.item(2, e.Row.Index).value Is Nothing Then
 
@@ -499,7 +499,7 @@ Public Class frmMasterList
                             dgvList.Item(0, e.Row.Index).Value = e.Row.Index + 1
                             ' The name cell's Tag keeps GroupId as text. DeleteRecord reads it
                             ' back to choose the parameter usage check.
-                            dgvList.Item("DgvColName", e.Row.Index).Tag = DTList.Rows(e.Row.Index).Item("GroupId") & ""
+                            dgvList.Item("dgvColName", e.Row.Index).Tag = DTList.Rows(e.Row.Index).Item("GroupId") & ""
                             ' Starting at 1 skips the serial column. Every other grid column name
                             ' must also be a DTList column alias, or the lookup throws.
                             For j As Integer = 1 To dgvList.Columns.Count - 1
