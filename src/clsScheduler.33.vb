@@ -105,17 +105,17 @@ Partial Public Class clsScheduler
         Try
             ' Or, not OrElse, so all three queries always run; a reference in any saved advance,
             ' exchange or expense counts as use.
-            If MasterDataAlreadyUsed("select 'x' from RecPayDetail where RP_CurrId=" & pCurrencyId) Or MasterDataAlreadyUsed("select 'x' from ExchangeDetail where Ex_SCurrId=" & pCurrencyId & " or Ex_DCurrId=" & pCurrencyId) _
+            If MasterDataAlreadyUsed("select 'x' from RecPayDetail where RP_CurrId=" & pCurrencyId) Or MasterDataAlreadyUsed("select 'x' from CurrExchangeDetail where Ex_SCurrId=" & pCurrencyId & " or Ex_DCurrId=" & pCurrencyId) _
           Or MasterDataAlreadyUsed("select 'x' from ExpenceDetail where ExpD_CurrId=" & pCurrencyId) Then
                 CurrencyUsed = True
             Else
                 Dim DtRowCount As Integer
-                If Not dSData.Tables("Advance") Is Nothing Then
-                    If dSData.Tables("Advance").Select("CurrencyId=" & pCurrencyId).Length > 0 Then
+                If Not dSData.Tables("dgvAdvance") Is Nothing Then
+                    If dSData.Tables("dgvAdvance").Select("CurrencyId=" & pCurrencyId).Length > 0 Then
                         CurrencyUsed = True
                         Exit Function
                     End If
-                    DtRowCount = dSData.Tables("Advance").Rows.Count
+                    DtRowCount = dSData.Tables("dgvAdvance").Rows.Count
                 End If
 
                 ' Grid rows below DtRowCount mirror the dataset rows already searched above, so
@@ -128,24 +128,24 @@ Partial Public Class clsScheduler
                     End If
                 Next
 
-                If Not dSData.Tables("Exchange") Is Nothing Then
-                    If dSData.Tables("Exchange").Select("ExchFromId=" & pCurrencyId & " or ExchToId=" & pCurrencyId).Length > 0 Then
+                If Not dSData.Tables("dgvExchange") Is Nothing Then
+                    If dSData.Tables("dgvExchange").Select("ExchFromId=" & pCurrencyId & " or ExchToId=" & pCurrencyId).Length > 0 Then
                         CurrencyUsed = True
                         Exit Function
                     End If
-                    DtRowCount = dSData.Tables("Exchange").Rows.Count
+                    DtRowCount = dSData.Tables("dgvExchange").Rows.Count
                 End If
                 For i As Integer = DtRowCount To mfrm.dgvExchange.rows.count - 1
                     CurrencyUsed = Val(mfrm.dgvExchange.item("dgvColExFrom", i).tag & "") = pCurrencyId Or Val(mfrm.dgvExchange.item("dgvColExTo", i).tag & "") = pCurrencyId
                     If CurrencyUsed = True Then Exit Function
                 Next
 
-                If Not dSData.Tables("Expense") Is Nothing Then
-                    If dSData.Tables("Expense").Select("CurrencyId=" & pCurrencyId).Length > 0 Then
+                If Not dSData.Tables("dgvExpense") Is Nothing Then
+                    If dSData.Tables("dgvExpense").Select("CurrencyId=" & pCurrencyId).Length > 0 Then
                         CurrencyUsed = True
                         Exit Function
                     End If
-                    DtRowCount = dSData.Tables("Expense").Rows.Count
+                    DtRowCount = dSData.Tables("dgvExpense").Rows.Count
                 End If
                 For i As Integer = DtRowCount To mfrm.dgvExpense.rows.count - 1
                     If Val(mfrm.dgvExpense.item("dgvColCurrency", i).tag & "") = pCurrencyId Then

@@ -23,14 +23,14 @@ Partial Public Class clsScheduler
             End If
 
             'For Flights
-            If dSData.Tables("Flight") Is Nothing = False Then
-                If dSData.Tables("Flight").Select("FromId=" & pLocationId & " or ToId=" & pLocationId).Length > 0 Then
+            If dSData.Tables("dgvFlight") Is Nothing = False Then
+                If dSData.Tables("dgvFlight").Select("FromId=" & pLocationId & " or ToId=" & pLocationId).Length > 0 Then
                     Return True
                 Else
                     ' Loaded rows are taken to sit first in the grid, so the loop below starts at
                     ' this count and checks only rows added on screen. For example, with 3 loaded
                     ' rows and 5 grid rows, grid rows 3 and 4 are scanned.
-                    vData = dSData.Tables("Flight").Rows.Count
+                    vData = dSData.Tables("dgvFlight").Rows.Count
                 End If
             End If
             For vi = vData To mfrm.dgvFlight.rows.count - 1
@@ -43,11 +43,11 @@ Partial Public Class clsScheduler
 
 
             'For Appointments
-            If dSData.Tables("Appointment") Is Nothing = False Then
-                If dSData.Tables("Appointment").Select("LocationId=" & pLocationId).Length > 0 Then
+            If dSData.Tables("dgvAppointment") Is Nothing = False Then
+                If dSData.Tables("dgvAppointment").Select("LocationId=" & pLocationId).Length > 0 Then
                     Return True
                 Else
-                    vData = dSData.Tables("Appointment").Rows.Count
+                    vData = dSData.Tables("dgvAppointment").Rows.Count
                 End If
             End If
             For vi = vData To mfrm.dgvAppointment.rows.count - 1
@@ -57,11 +57,11 @@ Partial Public Class clsScheduler
             Next
 
             'For Visit Reports
-            If dSData.Tables("VReport") Is Nothing = False Then
-                If dSData.Tables("VReport").Select("LocationId=" & pLocationId).Length > 0 Then
+            If dSData.Tables("dgvVReport") Is Nothing = False Then
+                If dSData.Tables("dgvVReport").Select("LocationId=" & pLocationId).Length > 0 Then
                     Return True
                 Else
-                    vData = dSData.Tables("VReport").Rows.Count
+                    vData = dSData.Tables("dgvVReport").Rows.Count
                 End If
             End If
             For vi = vData To mfrm.dgvVReport.rows.count - 1
@@ -89,11 +89,11 @@ Partial Public Class clsScheduler
                 HotelNameUsed = True
                 Exit Function
             End If
-            If dSData.Tables("Hotel") Is Nothing = False Then
-                If dSData.Tables("Hotel").Select("HotelId=" & pHotelId).Length > 0 Then
+            If dSData.Tables("dgvHotel") Is Nothing = False Then
+                If dSData.Tables("dgvHotel").Select("HotelId=" & pHotelId).Length > 0 Then
                     Return True
                 Else
-                    vData = dSData.Tables("Hotel").Rows.Count
+                    vData = dSData.Tables("dgvHotel").Rows.Count
                 End If
             End If
             ' With no Hotel table loaded, vData stays 0 and every grid row is scanned.
@@ -116,13 +116,13 @@ Partial Public Class clsScheduler
                 RoomTypeUsed = True
                 Exit Function
             End If
-            If dSData.Tables("Hotel") Is Nothing = False Then
+            If dSData.Tables("dgvHotel") Is Nothing = False Then
                 ' Select filters use the column names of the loaded table exactly as spelled here,
                 ' not the database names.
-                If dSData.Tables("Hotel").Select("RommTypeId=" & pRoomTypeId).Length > 0 Then
+                If dSData.Tables("dgvHotel").Select("RommTypeId=" & pRoomTypeId).Length > 0 Then
                     Return True
                 Else
-                    vData = dSData.Tables("Hotel").Rows.Count
+                    vData = dSData.Tables("dgvHotel").Rows.Count
                 End If
             End If
             For vi = vData To mfrm.dgvHotel.rows.count - 1
@@ -144,11 +144,11 @@ Partial Public Class clsScheduler
                 AirLineUsed = True
                 Exit Function
             End If
-            If dSData.Tables("Flight") Is Nothing = False Then
-                If dSData.Tables("Flight").Select("AirLineId=" & pAirLineId).Length > 0 Then
+            If dSData.Tables("dgvFlight") Is Nothing = False Then
+                If dSData.Tables("dgvFlight").Select("AirLineId=" & pAirLineId).Length > 0 Then
                     Return True
                 Else
-                    vData = dSData.Tables("Flight").Rows.Count
+                    vData = dSData.Tables("dgvFlight").Rows.Count
                 End If
             End If
             For vi = vData To mfrm.dgvFlight.rows.count - 1
@@ -174,13 +174,13 @@ Partial Public Class clsScheduler
                 ModeofPickUpUsed = True
                 Exit Function
             End If
-            If dSData.Tables("Flight") Is Nothing = False Then
+            If dSData.Tables("dgvFlight") Is Nothing = False Then
                 ' The data set column PUMId pairs with the database column SchF_POMId and the grid
                 ' column dgvColPUM. All three must be changed together.
-                If dSData.Tables("Flight").Select("DOMId=" & pModeId & " or PUMId=" & pModeId).Length > 0 Then
+                If dSData.Tables("dgvFlight").Select("DOMId=" & pModeId & " or PUMId=" & pModeId).Length > 0 Then
                     Return True
                 Else
-                    vData = dSData.Tables("Flight").Rows.Count
+                    vData = dSData.Tables("dgvFlight").Rows.Count
                 End If
             End If
             For vi = vData To mfrm.dgvFlight.rows.count - 1
@@ -205,11 +205,11 @@ Partial Public Class clsScheduler
                 CategoryUsed = True
                 Exit Function
             End If
-            If dSData.Tables("Expense") Is Nothing = False Then
-                If dSData.Tables("Expense").Select("CategoryId=" & pCategoryId).Length > 0 Then
+            If dSData.Tables("dgvExpense") Is Nothing = False Then
+                If dSData.Tables("dgvExpense").Select("CategoryId=" & pCategoryId).Length > 0 Then
                     Return True
                 Else
-                    vData = dSData.Tables("Expense").Rows.Count
+                    vData = dSData.Tables("dgvExpense").Rows.Count
                 End If
             End If
             For vi = vData To mfrm.dgvExpense.rows.count - 1
@@ -234,11 +234,11 @@ Partial Public Class clsScheduler
                 PaymentModeUsed = True
                 Exit Function
             End If
-            If dSData.Tables("Expense") Is Nothing = False Then
-                If dSData.Tables("Expense").Select("PymtModeId=" & pModeId).Length > 0 Then
+            If dSData.Tables("dgvExpense") Is Nothing = False Then
+                If dSData.Tables("dgvExpense").Select("PymtModeId=" & pModeId).Length > 0 Then
                     Return True
                 Else
-                    vData = dSData.Tables("Expense").Rows.Count
+                    vData = dSData.Tables("dgvExpense").Rows.Count
                 End If
             End If
             For vi = vData To mfrm.dgvExpense.rows.count - 1

@@ -15,12 +15,12 @@ Partial Public Class clsScheduler
             If MasterDataAlreadyUsed("select 'x' from RecPayDetail where RP_ModePrmId=" & pModeId) Then
                 TransactionModeUsed = True
             Else
-                If Not dSData.Tables("Advance") Is Nothing Then
-                    If dSData.Tables("Advance").Select("TransModeId=" & pModeId).Length > 0 Then
+                If Not dSData.Tables("dgvAdvance") Is Nothing Then
+                    If dSData.Tables("dgvAdvance").Select("TransModeId=" & pModeId).Length > 0 Then
                         TransactionModeUsed = True
                         Exit Function
                     Else
-                        iCount = dSData.Tables("Advance").Rows.Count
+                        iCount = dSData.Tables("dgvAdvance").Rows.Count
                     End If
                 End If
                 ' Grid rows before iCount are taken to mirror the DataTable rows already checked
@@ -50,12 +50,12 @@ Partial Public Class clsScheduler
             If MasterDataAlreadyUsed("select 'x' from AppointmentDetail where SchA_MwithId=" & pPersonId) Then
                 PersonalsUsed = True
             Else
-                If Not dSData.Tables("Appointment") Is Nothing Then
-                    If dSData.Tables("Appointment").Select("MeetWithId=" & pPersonId).Length > 0 Then
+                If Not dSData.Tables("dgvAppointment") Is Nothing Then
+                    If dSData.Tables("dgvAppointment").Select("MeetWithId=" & pPersonId).Length > 0 Then
                         PersonalsUsed = True
                         Exit Function
                     Else
-                        iCount = dSData.Tables("Appointment").Rows.Count
+                        iCount = dSData.Tables("dgvAppointment").Rows.Count
                     End If
                 End If
                 For i = iCount To mfrm.dgvAppointment.rows.count - 1
@@ -79,12 +79,12 @@ Partial Public Class clsScheduler
             If MasterDataAlreadyUsed("select 'x' from AppointmentDetail where SchA_CompNameId=" & pOtherId) Or MasterDataAlreadyUsed("select 'x' from VisitReport where SchV_CustomerId=" & pOtherId) Then
                 OthersUsed = True
             Else
-                If Not dSData.Tables("Appointment") Is Nothing Then
-                    If dSData.Tables("Appointment").Select("CompanyId=" & pOtherId).Length > 0 Then
+                If Not dSData.Tables("dgvAppointment") Is Nothing Then
+                    If dSData.Tables("dgvAppointment").Select("CompanyId=" & pOtherId).Length > 0 Then
                         OthersUsed = True
                         Exit Function
                     Else
-                        iCount = dSData.Tables("Appointment").Rows.Count
+                        iCount = dSData.Tables("dgvAppointment").Rows.Count
                     End If
                 End If
                 For i = iCount To mfrm.dgvAppointment.rows.count - 1
@@ -93,12 +93,12 @@ Partial Public Class clsScheduler
                         Exit Function
                     End If
                 Next
-                If Not dSData.Tables("VReport") Is Nothing Then
-                    If dSData.Tables("VReport").Select("CompanyId=" & pOtherId).Length > 0 Then
+                If Not dSData.Tables("dgvVReport") Is Nothing Then
+                    If dSData.Tables("dgvVReport").Select("CompanyId=" & pOtherId).Length > 0 Then
                         OthersUsed = True
                         Exit Function
                     Else
-                        iCount = dSData.Tables("VReport").Rows.Count
+                        iCount = dSData.Tables("dgvVReport").Rows.Count
                     End If
                 End If
                 For i = iCount To mfrm.dgvVReport.rows.count - 1
