@@ -1,0 +1,101 @@
+''' <summary>The Masters menu: personal information, the currency list and the parameter list.</summary>
+<Collection("UI")>
+Public Class MasterTests
+
+    ''' <summary>Opens the list from the Masters menu and, once shown, runs the action on it and closes it.</summary>
+    Private Shared Sub OnList(ByVal ui As Ui, ByVal pMenu As ToolStripMenuItem, ByVal act As Action(Of TripTotal.frmMasterList))
+        ui.Answer(Of TripTotal.frmMasterList)(Sub(f)
+                                                   act(f)
+                                                   f.Close()
+                                               End Sub)
+        pMenu.PerformClick()
+    End Sub
+
+    ''' <summary>Makes the row whose name cell shows pName current and clicks the context menu item.</summary>
+    Private Shared Sub ClickOn(ByVal f As TripTotal.frmMasterList, ByVal pName As String, ByVal pItem As ToolStripMenuItem)
+        For i As Integer = 0 To f.dgvList.Rows.Count - 1
+            If f.dgvList.Item("dgvColName", i).Value & "" = pName Then f.dgvList.CurrentCell = f.dgvList.Item("dgvColName", i)
+        Next
+        Assert.Equal(pName, f.dgvList.CurrentRow.Cells("dgvColName").Value)
+        pItem.PerformClick()
+    End Sub
+
+    ''' <summary>Answers the next frmMessage with its Ok/No button, keeping its text.</summary>
+    Private Shared Sub Refuse(ByVal ui As Ui, ByVal seen As List(Of String))
+        ui.Answer(Of TripTotal.frmMessage)(Sub(m)
+                                               seen.Add(m.LblMessage.Text)
+                                               m.Cancel_Button.PerformClick()
+                                           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PersonalInformationSavesEmployeeCurrencyAndNarration()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            ui.Answer(Of TripTotal.frmStart)(Sub(f)
+                                                 f.TxtName.Text = "Asha R Rao"
+                                                 f.txtCompany.Text = "Rao Exports"
+                                                 f.TxtCity.Text = "Pune"
+                                                 f.TxtCurrency.Text = "INR"
+                                                 f.txtNarration.Text = "Sales trip"
+                                                 f.OK_Button.PerformClick()
+                                             End Sub)
+            frm.TsmPersonalInformation.PerformClick()
+            Assert.Equal(1L, Ui.Scalar("select count(*) from EmployeeMaster"))
+            Assert.Equal("Rao Exports|Pune|-1", Ui.Scalar("select Emp_CompName||'|'||Emp_City||'|'||Emp_IsDefault from EmployeeMaster where Emp_Name='Asha R Rao'"))
+            Assert.Equal("INR", Ui.Scalar("select Curr_Name from CurrencyMaster where Curr_IsDefault=-1"))
+            Assert.Equal("Sales trip", Ui.Scalar("select Narration from DefaultData"))
+            Assert.Equal("Asha R Rao", frm.CmbEmployee.Text)
+            Assert.Equal("INR", frm.CmbBaseCurrency.Text)
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CurrencyListAddsACurrency()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            OnList(ui, frm.TsmCurrencyList, Sub(f)
+                                                ui.Answer(Of TripTotal.DEntryMaster)(Sub(d)
+                                                                                         d.TxtName.Text = "USD"
+                                                                                         d.TxtRate.Text = "1.5"
+                                                                                         d.OK_Button.PerformClick()
+                                                                                     End Sub)
+                                                f.tsmNew.PerformClick()
+                                            End Sub)
+            Assert.Equal("1.5|0", Ui.Scalar("select Curr_Rate||'|'||Curr_IsDefault from CurrencyMaster where Curr_Name='USD'"))
+            Assert.Contains("USD", frm.CmbBaseCurrency.Items.Cast(Of String))
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CurrencyListRefusesADuplicateTheHomeCurrencyAndACurrencyInUse()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            Dim seen As New List(Of String)
+            Ui.Scalar("insert into CurrencyMaster (Curr_Id,Curr_Name,Curr_Rate,Curr_IsDefault) values(50,'GBP',0.9,0)")
+            Ui.Scalar("insert into CurrExchangeDetail (Ex_Id,Ex_SchId,Ex_SCurrId,Ex_SAmt,Ex_DCurrId,Ex_DAmt) values(1,1,50,10,50,10)")
+            OnList(ui, frm.TsmCurrencyList, Sub(f)
+                                                ui.Answer(Of TripTotal.DEntryMaster)(Sub(d)
+                                                                                         d.TxtName.Text = "GBP"
+                                                                                         d.TxtRate.Text = "2"
+                                                                                         Refuse(ui, seen)
+                                                                                         d.OK_Button.PerformClick()
+                                                                                         d.Cancel_Button.PerformClick()
+                                                                                     End Sub)
+                                                f.tsmNew.PerformClick()
+                                                ui.Click("Yes", "delete this Currency")
+                                                Refuse(ui, seen)
+                                                ClickOn(f, "EUR", f.tsmDelete)
+                                                ui.Click("Yes", "delete this Currency")
+                                                Refuse(ui, seen)
+                                                ClickOn(f, "GBP", f.tsmDelete)
+                                            End Sub)
+            Assert.Equal({"Currency name already exists.", "You cannot delete the default currency.",
+                          "You cannot delete this currency unless you delete its transactions."}, seen.ToArray())
+            Assert.Equal(2L, Ui.Scalar("select count(*) from CurrencyMaster"))
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+End Class
