@@ -41,7 +41,8 @@ Partial Public Class frmSchedule
         If e.RowIndex >= 0 And e.ColumnIndex = 0 Then
             If sender.item(e.ColumnIndex, e.RowIndex) Is Nothing Then Exit Sub
             ' Written only when it differs: under Mono every write repaints the cell, which would
-            ' paint again without end.
+            ' paint again without end. Mono drops a write to the new row, so it is never written.
+            If sender.Rows(e.RowIndex).IsNewRow Then Exit Sub
             If sender.item(e.ColumnIndex, e.RowIndex).value <> e.RowIndex + 1 Then sender.item(e.ColumnIndex, e.RowIndex).value = e.RowIndex + 1
         End If
     End Sub
