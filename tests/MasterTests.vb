@@ -11,8 +11,10 @@ Public Class MasterTests
         pMenu.PerformClick()
     End Sub
 
-    ''' <summary>Makes the row whose name cell shows pName current and clicks the context menu item.</summary>
+    ''' <summary>Lets the list paint (its rows fill as they show, as the user sees them), makes the row whose name
+    ''' cell shows pName current and clicks the context menu item.</summary>
     Private Shared Sub ClickOn(ByVal f As TripTotal.frmMasterList, ByVal pName As String, ByVal pItem As ToolStripMenuItem)
+        Application.DoEvents()
         For i As Integer = 0 To f.dgvList.Rows.Count - 1
             If f.dgvList.Item("dgvColName", i).Value & "" = pName Then f.dgvList.CurrentCell = f.dgvList.Item("dgvColName", i)
         Next
@@ -95,6 +97,109 @@ Public Class MasterTests
             Assert.Equal({"Currency name already exists.", "You cannot delete the default currency.",
                           "You cannot delete this currency unless you delete its transactions."}, seen.ToArray())
             Assert.Equal(2L, Ui.Scalar("select count(*) from CurrencyMaster"))
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CurrencyListRefreshesEditsAndDeletes()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            OnList(ui, frm.TsmCurrencyList, Sub(f)
+                                                Ui.Scalar("insert into CurrencyMaster (Curr_Id,Curr_Name,Curr_Rate,Curr_IsDefault) values(50,'GBP',0.9,0)")
+                                                Ui.Scalar("insert into CurrencyMaster (Curr_Id,Curr_Name,Curr_Rate,Curr_IsDefault) values(51,'JPY',160,0)")
+                                                f.tsmRefresh.PerformClick()
+                                                ui.Answer(Of TripTotal.DEntryMaster)(Sub(d)
+                                                                                         d.TxtName.Text = "CHF"
+                                                                                         d.TxtRate.Text = "2"
+                                                                                         d.OK_Button.PerformClick()
+                                                                                     End Sub)
+                                                ClickOn(f, "GBP", f.tsmEdit)
+                                                ui.Click("Yes", "delete this Currency")
+                                                ClickOn(f, "JPY", f.tsmDelete)
+                                            End Sub)
+            Assert.Equal("CHF|2.0|0", Ui.Scalar("select Curr_Name||'|'||Curr_Rate||'|'||Curr_IsDefault from CurrencyMaster where Curr_Id=50"))
+            Assert.Equal(0L, Ui.Scalar("select count(*) from CurrencyMaster where Curr_Name in ('GBP','JPY')"))
+            Assert.Equal("EUR", Ui.Scalar("select Curr_Name from CurrencyMaster where Curr_IsDefault=-1"))
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
+    ''' <summary>Answers the next DEntryMaster: name, group (by its text, if given) and the extra fields, then OK.</summary>
+    Private Shared Sub Enter(ByVal ui As Ui, ByVal pName As String, ByVal pGroup As String, Optional ByVal extra As Action(Of TripTotal.DEntryMaster) = Nothing)
+        ui.Answer(Of TripTotal.DEntryMaster)(Sub(d)
+                                                 d.TxtName.Text = pName
+                                                 If pGroup <> "" Then d.CmbGroup.SelectedIndex = d.CmbGroup.Items.IndexOf(pGroup)
+                                                 If extra IsNot Nothing Then extra(d)
+                                                 d.OK_Button.PerformClick()
+                                             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ParameterListAddsEditsAndDeletesAnExpenseCategory()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            OnList(ui, frm.TsmParameterList, Sub(f)
+                                                 Enter(ui, "Taxi", "Expense Category")
+                                                 f.tsmNew.PerformClick()
+                                                 Enter(ui, "Cab", "")
+                                                 ClickOn(f, "Taxi", f.tsmEdit)
+                                                 ui.Click("Yes", "delete this Parameter")
+                                                 ClickOn(f, "Entertainment", f.tsmDelete)
+                                             End Sub)
+            Assert.Equal("4|-1", Ui.Scalar("select Prm_PrmGId||'|'||Prm_Editable from ParameterMaster where Prm_Name='Cab'"))
+            Assert.Equal(0L, Ui.Scalar("select count(*) from ParameterMaster where Prm_Name in ('Taxi','Entertainment')"))
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParameterListKeepsTheCashFlagHotelAddressAndPersonnelPhonesAndCompany()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            OnList(ui, frm.TsmParameterList, Sub(f)
+                                                 Enter(ui, "Petty Cash", "Payment Mode", Sub(d) d.chktocash.Checked = True)
+                                                 f.tsmNew.PerformClick()
+                                                 Enter(ui, "Ritz", "Hotel", Sub(d)
+                                                                                d.Txtdescription.Text = "MG Road"
+                                                                                d.TxtTelNo.Text = "555 1234"
+                                                                            End Sub)
+                                                 f.tsmNew.PerformClick()
+                                                 Enter(ui, "Acme", "Others")
+                                                 f.tsmNew.PerformClick()
+                                                 Enter(ui, "Ravi", "Personnel", Sub(d)
+                                                                                    d.TxtTelNo.Text = "020 1"
+                                                                                    d.TxtMobile.Text = "98"
+                                                                                    d.CmbCompany.SelectedIndex = d.CmbCompany.Items.IndexOf("Acme")
+                                                                                End Sub)
+                                                 f.tsmNew.PerformClick()
+                                             End Sub)
+            Dim p As Func(Of String, Object) = Function(n) Ui.Scalar("select Prm_PrmGId||'|'||Prm_Description from ParameterMaster where Prm_Name='" & n & "'")
+            Dim acme = Ui.Scalar("select Prm_Id from ParameterMaster where Prm_Name='Acme' and Prm_PrmGId=12")
+            Assert.Equal("3|1", p("Petty Cash"))
+            Assert.Equal("8|MG Road" & Chr(157) & "555 1234", p("Ritz"))
+            Assert.Equal("11|020 1" & Chr(157) & "98" & Chr(157) & "Acme" & Chr(157) & acme, p("Ravi"))
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParameterListRefusesASystemParameterAndOneInUse()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            Dim seen As New List(Of String)
+            Ui.Scalar("insert into ExpenceDetail (ExpD_id,ExpD_SchId,ExpD_CtgPrmId) values(1,1,10)")
+            OnList(ui, frm.TsmParameterList, Sub(f)
+                                                 ui.Click("Yes", "delete this Parameter")
+                                                 Refuse(ui, seen)
+                                                 ClickOn(f, "Cash", f.tsmDelete)
+                                                 ui.Click("Yes", "delete this Parameter")
+                                                 Refuse(ui, seen)
+                                                 ClickOn(f, "Restaurant", f.tsmDelete)
+                                             End Sub)
+            Assert.Equal({"You cannot delete system parameters.",
+                          "You cannot delete this parameter unless you delete its transactions."}, seen.ToArray())
+            Assert.Equal(2L, Ui.Scalar("select count(*) from ParameterMaster where Prm_Id in (7,10)"))
             Assert.False(ui.TimedOut)
         End Using
     End Sub
