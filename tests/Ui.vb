@@ -122,6 +122,9 @@ Public Class Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
+        ' Finalizers run now, while the UI thread is alive, not when the runner unloads the tests.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         If TimedOut Then Throw New TimeoutException(String.Join(" || ", mSeen))
     End Sub
 End Class

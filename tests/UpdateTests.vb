@@ -11,12 +11,12 @@ Public Class UpdateTests
     ''' the address is written into the program's setting here.
     ''' </summary>
     Private Shared Function StartServer(ByVal pPackage As String, ByVal pBytes As Byte()) As Process
-        Dim url As String = XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TripTotal.exe.config")).Descendants("value").First().Value
+        Dim url As String = XDocument.Load(Path.Combine(Path.GetDirectoryName(GetType(UpdateTests).Assembly.Location), "TripTotal.exe.config")).Descendants("value").First().Value
         Global.TripTotal.My.MySettings.Default("TripTotal_updateapps_UpdateApps") = url
         Dim folder As String = Path.Combine(Path.GetTempPath(), "ttpkg-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         File.WriteAllBytes(Path.Combine(folder, pPackage), pBytes)
-        Dim exe As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/UpdateServer/bin/Release/net48/UpdateServer.exe"))
+        Dim exe As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(UpdateTests).Assembly.Location), "../../../../stubs/UpdateServer/bin/Release/net48/UpdateServer.exe"))
         Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & New Uri(url).Port & " """ & folder & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Assert.StartsWith("UpdateServer listening", p.StandardOutput.ReadLine())
         Return p

@@ -7,11 +7,21 @@ dotnet build stubs/UpdateServer/UpdateServer.vbproj -c Release -nologo -v q
 dotnet build tests/TripTotal.Tests.vbproj -c Release -nologo -v q
 runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48)
 work=$(mktemp -d)
-mkdir -p "$work/registry" "$work/home"
+mkdir -p "$work/registry"
+run() {
+  ( cd "$work" && MONO_IOMAP=all MONO_REGISTRY_PATH="$work/registry" \
+    timeout 2400 xvfb-run -a mono "$runner/xunit.console.exe" "$OLDPWD/tests/bin/Release/net48/TripTotal.Tests.dll" \
+    -parallel none -noshadow -xml "$work/results.xml" )
+}
 status=0
-( cd "$work" && MONO_IOMAP=all MONO_REGISTRY_PATH="$work/registry" \
-  timeout 3000 xvfb-run -a mono "$runner/xunit.console.exe" "$OLDPWD/tests/bin/Release/net48/TripTotal.Tests.dll" \
-  -parallel none -noshadow -xml "$work/results.xml" ) || status=$?
+run || status=$?
+# Mono at times times out finalizing the test domain after the last test, before the results are
+# written; then the run is made once more.
+if [ ! -f "$work/results.xml" ]; then
+  echo "no results were written (the runner died after the tests); running them once more"
+  status=0
+  run || status=$?
+fi
 if [ -f "$work/results.xml" ]; then
   python3 - "$work/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
