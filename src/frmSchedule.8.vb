@@ -8,12 +8,8 @@ Partial Public Class frmSchedule
     ''' </summary>
     Private Sub DGVAdvance_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DGVAdvance.EditingControlShowing, dgvExchange.EditingControlShowing, dgvExpense.EditingControlShowing, dgvFlight.EditingControlShowing, dgvHotel.EditingControlShowing, dgvAppointment.EditingControlShowing, dgvVReport.EditingControlShowing
         Try
-            If Not cmbDgvGrid Is Nothing Then
-                cmbDgvGrid = Nothing
-            End If
-            If Not TxtDgvGrid Is Nothing Then
-                TxtDgvGrid = Nothing
-            End If
+            cmbDgvGrid = Nothing
+            TxtDgvGrid = Nothing
             If sender.CurrentCell Is Nothing Then Exit Sub
 
             If TypeOf e.Control Is ComboBox Then
@@ -274,16 +270,11 @@ Partial Public Class frmSchedule
         Dim strColumn As String = sender.CurrentCell.OwningColumn.Name
         If IsDate(e.FormattedValue & "") And gSMDatePeriod Then
             If CDate(e.FormattedValue & "").Date < DTPSchFrom.Value.Date Or CDate(e.FormattedValue & "").Date > DTPSchTo.Value.Date Then
-                If ShowMessage(pWhat & " date is not within the schedule period. Do you want to continue?", "YesNo") = Windows.Forms.DialogResult.Cancel Then
-                    sender.CurrentCell = sender.Item(strColumn, e.RowIndex)
-                    e.Cancel = True
-                    TCSchedule.SelectedIndex = pTab
-                    sender.Focus()
-                Else
-                    sender.CurrentCell = sender.Item(strColumn, e.RowIndex)
-                    TCSchedule.SelectedIndex = pTab
-                    sender.Focus()
-                End If
+                Dim blnCancel As Boolean = ShowMessage(pWhat & " date is not within the schedule period. Do you want to continue?", "YesNo") = Windows.Forms.DialogResult.Cancel
+                sender.CurrentCell = sender.Item(strColumn, e.RowIndex)
+                e.Cancel = blnCancel
+                TCSchedule.SelectedIndex = pTab
+                sender.Focus()
             End If
         End If
     End Sub
