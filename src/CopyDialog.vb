@@ -14,12 +14,15 @@ Public Class CopyDialog
             CmdSchNo.CommandText = "Select 'x' from SchedulerMaster where Sch_Name=?"
             CmdSchNo.Parameters.AddWithValue("@SchName", Trim(txtSchNo.Text))
             CmdSchNo.Connection = AccessConn
-            If Trim(CmdSchNo.ExecuteScalar() & "") = "x" Then
-                MsgBox("The schedule name entered already exists.")
-                txtSchNo.Focus()
-                Exit Sub
-            End If
-            CmdSchNo.Dispose()
+            Try
+                If Trim(CmdSchNo.ExecuteScalar() & "") = "x" Then
+                    MsgBox("The schedule name entered already exists.")
+                    txtSchNo.Focus()
+                    Exit Sub
+                End If
+            Finally
+                CmdSchNo.Dispose()
+            End Try
             CmdSchNo = Nothing
         End If
 
