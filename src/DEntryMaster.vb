@@ -226,7 +226,7 @@ Public Class DEntryMaster
                 Exit Function
         End Select
         Me.ShowDialog(Owner)
-        Return IIf(Me.DialogResult, lngRecId, 0)
+        Return IIf(Me.DialogResult = Windows.Forms.DialogResult.OK, lngRecId, 0)
 
     End Function
 
@@ -479,7 +479,7 @@ Public Class DEntryMaster
                                 strSql = "Insert into CurrencyMaster (Curr_Id,Curr_Name,Curr_Rate, Curr_IsDefault,ModifiedBy,ModifiedDate) values(" _
                                 & CStr(mId) & ",'" & ModCommon.FormatString(TxtName.Text) & "','" & CDbl(TxtRate.Text) & "'," _
                                  & IIf(ChkDefault.Checked = True, -1, 0) _
-                                 & "," & "1,#" & Now & "#)"
+                                 & "," & "1,#" & Now.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#)"
 
                             End If
                             cmdMaster.CommandText = strSql
@@ -573,7 +573,7 @@ Public Class DEntryMaster
                                 mId = Val(cmdMaster.ExecuteScalar & "") + 1
                                 strSql = "Insert into ParameterMaster  (Prm_Id,Prm_Name,Prm_Description,Prm_PrmGId, Prm_Editable,ModifiedBy,ModifiedDate) values(" _
                                 & CStr(mId) & ",'" & ModCommon.FormatString(TxtName.Text) & "','" & strDesc & "'," & arrGroup(CmbGroup.SelectedIndex) _
-                                & ",-1,1,#" & Now & "#)"
+                                & ",-1,1,#" & Now.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#)"
 
                             End If
 
@@ -661,11 +661,11 @@ Public Class DEntryMaster
                 e.Handled = True
                 Exit Sub
             End If
-            ' Once a separator exists, a digit typed anywhere but position 0 overwrites the
+            ' Once a separator exists, a digit typed after the separator overwrites the
             ' character at the caret instead of inserting. For example, "1.2345" with the caret
             ' after the separator becomes "1.9345" when 9 is typed. At the end, the digit is
             ' appended.
-            If Test_Car > 0 And IPKT > 0 Then
+            If Test_Car >= IPKT And IPKT > 0 Then
                 If Len(sender.text) <= Test_Car Then
                     sender.text = sender.text & e.KeyChar
                 Else
