@@ -76,7 +76,7 @@ Module ModCommon
                     ctrl.Rows.clear()
                 ElseIf TypeOf (ctrl) Is TextBox Then
                     If UCase(Trim(ctrl.tag)) = "NUMBER" Then
-                        ctrl.Text = Format(0, 2)
+                        ctrl.Text = Format(0, "0")
                     ElseIf UCase(Trim(ctrl.tag)) = "DECNUMBER" Then
                         ctrl.Text = Format(0, "0")
                     Else
@@ -174,7 +174,7 @@ Module ModCommon
             ' Val only reads "." as a decimal point, so the local separator is swapped first. With
             ' "," as separator, "12,5" becomes "12.5" and gives 12.5. If ConnectDatabase has not
             ' set gChrDecimalSep, the result stays at the default 0.
-            If gChrDecimalSep <> "" Then DoubleValue = Val(Replace(Str1, gChrDecimalSep, "."))
+            If gChrDecimalSep <> "" Then DoubleValue = Val(Replace(Replace(Str1, System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberGroupSeparator, ""), gChrDecimalSep, "."))
         Else
             DoubleValue = 0
         End If
@@ -280,6 +280,7 @@ Module ModCommon
         Else
             SelectRecord = 0
         End If
+        mFrm.Dispose()
         mFrm = Nothing
     End Function
 
@@ -417,6 +418,7 @@ Module ModCommon
             ' DialogResult.None.
             MsgBox(ex.Message)
         Finally
+            If MFrm IsNot Nothing Then MFrm.Dispose()
             MFrm = Nothing
         End Try
     End Function
@@ -602,11 +604,16 @@ Module ModCommon
             ' The key is only created when .tts is absent, so an existing entry keeps its old icon
             ' path. Writing under ClassesRoot can fail without elevated rights, and the empty
             ' catch then leaves nothing registered.
-            If Registry.ClassesRoot.OpenSubKey(".tts", True) Is Nothing Then
-                Registry.ClassesRoot.CreateSubKey(".tts", RegistryKeyPermissionCheck.ReadWriteSubTree)
-                Registry.ClassesRoot.OpenSubKey(".tts", True).CreateSubKey("DefaultIcon", RegistryKeyPermissionCheck.ReadWriteSubTree)
-                ' The empty value name sets the key's default value, which holds the icon path.
-                Registry.ClassesRoot.OpenSubKey(".tts", True).OpenSubKey("DefaultIcon", True).SetValue("", Application.StartupPath & "\tts.ico")
+            Dim mKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(".tts", True)
+            If mKey Is Nothing Then
+                Using mTts As RegistryKey = Registry.ClassesRoot.CreateSubKey(".tts", RegistryKeyPermissionCheck.ReadWriteSubTree)
+                    Using mIcon As RegistryKey = mTts.CreateSubKey("DefaultIcon", RegistryKeyPermissionCheck.ReadWriteSubTree)
+                        ' The empty value name sets the key's default value, which holds the icon path.
+                        mIcon.SetValue("", Application.StartupPath & "\tts.ico")
+                    End Using
+                End Using
+            Else
+                mKey.Close()
             End If
         Catch
         End Try
