@@ -12,6 +12,8 @@ Module ModDatabase
         Dim TTCatalog As New Catalog
         Dim cmdCommand As OleDbCommand = Nothing
         Dim strCreate As String
+        Dim filePath As String = ""
+        Dim blnCreated As Boolean = False
         ' Assigning to the function name sets the return value. It stays False until every
         ' statement has run.
         CreateNewDatabase = False
@@ -22,7 +24,7 @@ Module ModDatabase
             Dim strProvider As String
             ' The path comes from the process working directory, not the executable folder, so a
             ' different working directory makes this check and create a different file.
-            Dim filePath As String = My.Computer.FileSystem.CurrentDirectory & "\"
+            filePath = My.Computer.FileSystem.CurrentDirectory & "\"
             filePath = filePath & "Data.ttd"
             strPassword = "YOUR_DB_PASSWORD"
 
@@ -35,6 +37,7 @@ Module ModDatabase
             ' is missing. An existing file is left as it is, and its schema is not checked.
             If Len(Dir(filePath)) <= 0 Then
                 TTCatalog.Create(strDataSource)
+                blnCreated = True
                 ' The ADOX connection is closed and released before the OleDb connection opens the
                 ' same file.
                 TTCatalog.ActiveConnection.close()
@@ -425,8 +428,8 @@ Module ModDatabase
             ' This line is also reached when the file already existed and no statement ran.
             CreateNewDatabase = True
         Catch Ex As Exception
-            ' A failure after Catalog.Create leaves Data.ttd on disk, so the next call finds the
-            ' file and returns True without building the rest.
+            ' A failure after Catalog.Create removes the partly built Data.ttd in the Finally
+            ' block, so the next call builds it again.
             ShowMessage(Ex.Message, "Warning")
             CreateNewDatabase = False
         Finally
@@ -438,6 +441,18 @@ Module ModDatabase
 
                 End If
                 AccessConn = Nothing
+            End If
+            If blnCreated AndAlso Not CreateNewDatabase Then
+                Try
+                    If TTCatalog IsNot Nothing Then TTCatalog.ActiveConnection.close()
+                Catch
+                End Try
+                TTCatalog = Nothing
+                Try
+                    OleDbConnection.ReleaseObjectPool()
+                    System.IO.File.Delete(filePath)
+                Catch
+                End Try
             End If
         End Try
     End Function

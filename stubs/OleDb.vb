@@ -38,6 +38,11 @@ Namespace Global.System.Data.OleDb
                 Sqlite = Nothing
             End If
         End Sub
+
+        ' Lets go of the pooled connections, so that the file can be deleted.
+        Public Shared Sub ReleaseObjectPool()
+            SqliteConnection.ClearAllPools()
+        End Sub
     End Class
 
     Public Class OleDbParameterCollection
