@@ -68,6 +68,7 @@ Partial Public Class clsImport
             dt.Dispose()
             ds.Dispose()
         Catch ex As System.Exception
+            Throw
         End Try
         Return i
     End Function
@@ -85,7 +86,7 @@ Partial Public Class clsImport
                 cmd.CommandText = "select max(curr_id) from CurrencyMaster"
                 ' The new id is the highest id plus one. On an empty table this is 1.
                 i = Val(cmd.ExecuteScalar & "") + 1
-                str = "Insert into CurrencyMaster (Curr_Id,Curr_Name,Curr_Rate, Curr_IsDefault,ModifiedBy,ModifiedDate) values(" & i & ",'" & Replace(Value, "'", "''") & "',1,'0',1,#" & Now() & "#)"
+                str = "Insert into CurrencyMaster (Curr_Id,Curr_Name,Curr_Rate, Curr_IsDefault,ModifiedBy,ModifiedDate) values(" & i & ",'" & Replace(Value, "'", "''") & "',1,'0',1,#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#)"
                 cmd.CommandText = str
                 cmd.ExecuteNonQuery()
             End If
@@ -106,7 +107,7 @@ Partial Public Class clsImport
             If i <= 0 Then
                 Cmd.CommandText = "select max(Prm_id) from ParameterMaster "
                 i = Val(Cmd.ExecuteScalar & "") + 1
-                str = "Insert into ParameterMaster  (Prm_Id,Prm_Name,Prm_Description,Prm_PrmGId, Prm_Editable,ModifiedBy,ModifiedDate) values(" & i & ",'" & Replace(Value, "'", "''") & "','" & Replace(Description, "'", "''") & "','" & GrpValue & "',-1,1,#" & Now() & "#)"
+                str = "Insert into ParameterMaster  (Prm_Id,Prm_Name,Prm_Description,Prm_PrmGId, Prm_Editable,ModifiedBy,ModifiedDate) values(" & i & ",'" & Replace(Value, "'", "''") & "','" & Replace(Description, "'", "''") & "','" & GrpValue & "',-1,1,#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#)"
                 Cmd.CommandText = str
                 Cmd.ExecuteNonQuery()
             End If
