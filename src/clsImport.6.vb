@@ -76,7 +76,7 @@ Partial Public Class clsImport
 
                                 sCommand.CommandText = strQuery
                                 sCommand.Parameters.Clear()
-                                sCommand.Parameters.AddWithValue("@Sch_Name", dv(0)("Sch_Name") & "")
+                                sCommand.Parameters.AddWithValue("@Sch_Name", Trim(frm.DGV2.Item("dgvSname", rw).Value))
                                 sCommand.Parameters.AddWithValue("@Sch_Narration", dv(0)("Sch_Narration") & "")
                                 sCommand.ExecuteNonQuery()
                                 sCommand.Parameters.Clear()
