@@ -68,6 +68,8 @@ Partial Public Class clsImport
             End If
         Catch ex As Exception
             ShowMessage(Err.Description, "Warning")
+        Finally
+            If frm IsNot Nothing Then frm.Dispose()
         End Try
 
     End Function
