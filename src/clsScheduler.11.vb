@@ -59,7 +59,7 @@ Partial Public Class clsScheduler
                         ' Writing the new id back makes the next save update this row instead of
                         ' inserting it again.
                         If Val(.Item("dgvColId", i).Value & "") = 0 Then .Item("dgvColId", i).Value = lngExchangeId
-                        If Val(.Item("dgvColExFrom", i).Tag & "") = gDefltCurrId And Not Val(.Item("dgvColExTo", i).Value & "") = gDefltCurrId Then
+                        If Val(.Item("dgvColExFrom", i).Tag & "") = gDefltCurrId And Not Val(.Item("dgvColExTo", i).Tag & "") = gDefltCurrId Then
                             ' The stored rate is units of the target currency per home unit,
                             ' rounded to four places: 100 home to 8500 gives 85.
                             tstrSql = "Update CurrencyMaster set Curr_Rate='" & Math.Round(FormatNumber(.Item("dgvColToAmount", i).Value, 4, , , False) / FormatNumber(.Item("dgvColFrAmount", i).Value, 4, , , False), 4) & "' where Curr_Id=" & Val(.Item("dgvColExTo", i).Tag)
