@@ -64,6 +64,7 @@ Partial Public Class clsScheduler
                                        & Format(Now, My.Application.Culture.DateTimeFormat.ShortDatePattern.ToString & " " & My.Application.Culture.DateTimeFormat.ShortTimePattern.ToString) & "')"
                                 Cmd.CommandText = SQLStmt1
                                 Cmd.ExecuteNonQuery()
+                                bInsert = True
                             End If
                         Else
                             SQLStmt1 = "update VisitReport set SchV_LocationId=" & Val(.Item("dgvColLocation", i).Tag & "") _
@@ -78,7 +79,7 @@ Partial Public Class clsScheduler
                             Cmd.CommandText = SQLStmt1
                             Cmd.ExecuteNonQuery()
                         End If
-                        If Val(.Item("dgvColId", i).Value & "") = 0 Then
+                        If Val(.Item("dgvColId", i).Value & "") = 0 And bInsert Then
                             .Item("dgvColId", i).Value = lngNewId
 
                         End If
