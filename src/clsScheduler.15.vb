@@ -53,7 +53,7 @@ Partial Public Class clsScheduler
                             mfrm.TCSchedule.SelectedIndex = 2
                             .focus()
                             Exit Function
-                        ElseIf (GetDoubleValue(.Item("dgvColExRate", intI).Value, 4) <= 0) Then
+                        ElseIf Not IsNothing(.Item("dgvColExRate", intI).Value) AndAlso (GetDoubleValue(.Item("dgvColExRate", intI).Value, 4) <= 0) Then
                             ' FormatNumber rounds to 4 decimals without group separators so
                             ' CDbl can parse it. For example, 1234.5 becomes "1234.5000", and
                             ' 0.00004 becomes "0.0000", which is rejected.
