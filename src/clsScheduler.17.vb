@@ -14,7 +14,7 @@ Partial Public Class clsScheduler
                        Trim((.Item("dgvColRemark", rowCount).value & "")) <> "" Or _
                        NumberExit(.Item("dgvColFrAmount", rowCount).value & "") Or _
                        NumberExit(.Item("dgvColToAmount", rowCount).value & "") Or _
-                       IsDate(.Item("dgvColExRate", rowCount).value & "") Then
+                       IsDate(.Item("dgvColDate", rowCount).value & "") Then
 
                         'Validate date
                         If Not IsDate(.Item("dgvColDate", rowCount).value & "") Then
