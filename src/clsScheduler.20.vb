@@ -21,7 +21,7 @@ Partial Public Class clsScheduler
                 End If
             End If
         Catch ex As Exception
-
+            ShowMessage(ex.Message, "Warning")
         End Try
     End Sub
     Public Sub AddRowToDataset(ByVal pGridName As String, ByVal SourceRowIndex As Integer)
@@ -40,7 +40,7 @@ Partial Public Class clsScheduler
             End If
 
         Catch ex As Exception
-
+            ShowMessage(ex.Message, "Warning")
         End Try
     End Sub
     Public Sub ClearRowDataset(ByVal pGridName As String, ByVal SourceRowIndex As Integer)
