@@ -54,8 +54,12 @@ Partial Public Class clsScheduler
 
 
                                 ' Appointment tags hold the grid index of their linked visit
-                                ' report, so only links to the index just removed are cleared.
-                                If Val(mfrm.dgvAppointment.Item("dgvColButton", irow).Tag & "") = intRow Then mfrm.dgvAppointment.Item("dgvColButton", irow).Tag = Nothing
+                                ' report, so links to the index just removed are cleared and higher indexes shift down.
+                                If Val(mfrm.dgvAppointment.Item("dgvColButton", irow).Tag & "") = intRow Then
+                                    mfrm.dgvAppointment.Item("dgvColButton", irow).Tag = Nothing
+                                ElseIf Val(mfrm.dgvAppointment.Item("dgvColButton", irow).Tag & "") > intRow Then
+                                    mfrm.dgvAppointment.Item("dgvColButton", irow).Tag = Val(mfrm.dgvAppointment.Item("dgvColButton", irow).Tag & "") - 1
+                                End If
                             End If
 
                         Next
@@ -183,6 +187,7 @@ Partial Public Class clsScheduler
 
 
             End If
+            NavigateRecord = True
         Catch exp As Exception
             'Shows The error message And exit.
             ModCommon.ShowMessage(exp.Message, "Warning")
