@@ -58,9 +58,9 @@ Partial Public Class clsScheduler
                         ' A currency not yet listed goes in the last slot. All three arrays are
                         ' resized together so the same index points to the id, the label and the
                         ' total.
-                        ReDim Preserve intCurrency(intCurrency.Length + 1)
-                        ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length + 1)
-                        ReDim Preserve stCurrencyValue(stCurrencyValue.Length + 1)
+                        ReDim Preserve intCurrency(intCurrency.Length)
+                        ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length)
+                        ReDim Preserve stCurrencyValue(stCurrencyValue.Length)
 
                         intCurrency(intCurrency.Length - 1) = mfrm.dgvAdvance.Item("dgvColCurrency", intItemNo).tag
                         stCurrencyLabel(stCurrencyLabel.Length - 1) = mfrm.dgvAdvance.Item("dgvColCurrency", intItemNo).Value
@@ -84,9 +84,9 @@ Partial Public Class clsScheduler
                             Next
 
                             If blnFound = False Then
-                                ReDim Preserve intCurrency(intCurrency.Length + 1)
-                                ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length + 1)
-                                ReDim Preserve stCurrencyValue(stCurrencyValue.Length + 1)
+                                ReDim Preserve intCurrency(intCurrency.Length)
+                                ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length)
+                                ReDim Preserve stCurrencyValue(stCurrencyValue.Length)
 
                                 intCurrency(intCurrency.Length - 1) = Val(dSData.Tables("dgvAdvance").rows(intItemNo)("CurrencyId") & "")
                                 stCurrencyLabel(stCurrencyLabel.Length - 1) = dSData.Tables("dgvAdvance").rows(intItemNo)("dgvColCurrency") & ""
@@ -115,9 +115,9 @@ Partial Public Class clsScheduler
                     Next
 
                     If blnFound = False Then
-                        ReDim Preserve intCurrency(intCurrency.Length + 1)
-                        ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length + 1)
-                        ReDim Preserve stCurrencyValue(stCurrencyValue.Length + 1)
+                        ReDim Preserve intCurrency(intCurrency.Length)
+                        ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length)
+                        ReDim Preserve stCurrencyValue(stCurrencyValue.Length)
 
                         intCurrency(intCurrency.Length - 1) = mfrm.dgvExpense.Item("dgvColCurrency", intItemNo).tag
                         stCurrencyLabel(stCurrencyLabel.Length - 1) = mfrm.dgvExpense.Item("dgvColCurrency", intItemNo).Value
@@ -143,9 +143,9 @@ Partial Public Class clsScheduler
                             Next
 
                             If blnFound = False Then
-                                ReDim Preserve intCurrency(intCurrency.Length + 1)
-                                ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length + 1)
-                                ReDim Preserve stCurrencyValue(stCurrencyValue.Length + 1)
+                                ReDim Preserve intCurrency(intCurrency.Length)
+                                ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length)
+                                ReDim Preserve stCurrencyValue(stCurrencyValue.Length)
 
                                 intCurrency(intCurrency.Length - 1) = Val(dSData.Tables("dgvExpense").rows(intItemNo)("CurrencyId") & "")
                                 stCurrencyLabel(stCurrencyLabel.Length - 1) = dSData.Tables("dgvExpense").rows(intItemNo)("dgvColCurrency") & ""
@@ -174,9 +174,9 @@ Partial Public Class clsScheduler
                     Next
 
                     If blnFound = False Then
-                        ReDim Preserve intCurrency(intCurrency.Length + 1)
-                        ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length + 1)
-                        ReDim Preserve stCurrencyValue(stCurrencyValue.Length + 1)
+                        ReDim Preserve intCurrency(intCurrency.Length)
+                        ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length)
+                        ReDim Preserve stCurrencyValue(stCurrencyValue.Length)
 
                         intCurrency(intCurrency.Length - 1) = mfrm.dgvExchange.Item("dgvColExFrom", intItemNo).tag
                         stCurrencyLabel(stCurrencyLabel.Length - 1) = mfrm.dgvExchange.Item("dgvColExFrom", intItemNo).Value
@@ -201,9 +201,9 @@ Partial Public Class clsScheduler
                             Next
 
                             If blnFound = False Then
-                                ReDim Preserve intCurrency(intCurrency.Length + 1)
-                                ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length + 1)
-                                ReDim Preserve stCurrencyValue(stCurrencyValue.Length + 1)
+                                ReDim Preserve intCurrency(intCurrency.Length)
+                                ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length)
+                                ReDim Preserve stCurrencyValue(stCurrencyValue.Length)
 
                                 intCurrency(intCurrency.Length - 1) = Val(dSData.Tables("dgvExchange").rows(intItemNo)("ExchFromId") & "")
                                 stCurrencyLabel(stCurrencyLabel.Length - 1) = dSData.Tables("dgvExchange").rows(intItemNo)("dgvColExFrom") & ""
@@ -231,9 +231,9 @@ Partial Public Class clsScheduler
                     Next
 
                     If blnFound = False Then
-                        ReDim Preserve intCurrency(intCurrency.Length + 1)
-                        ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length + 1)
-                        ReDim Preserve stCurrencyValue(stCurrencyValue.Length + 1)
+                        ReDim Preserve intCurrency(intCurrency.Length)
+                        ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length)
+                        ReDim Preserve stCurrencyValue(stCurrencyValue.Length)
 
                         intCurrency(intCurrency.Length - 1) = mfrm.dgvExchange.Item("dgvColExTo", intItemNo).tag
                         stCurrencyLabel(stCurrencyLabel.Length - 1) = mfrm.dgvExchange.Item("dgvColExTo", intItemNo).Value
@@ -255,9 +255,9 @@ Partial Public Class clsScheduler
                             Next
 
                             If blnFound = False Then
-                                ReDim Preserve intCurrency(intCurrency.Length + 1)
-                                ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length + 1)
-                                ReDim Preserve stCurrencyValue(stCurrencyValue.Length + 1)
+                                ReDim Preserve intCurrency(intCurrency.Length)
+                                ReDim Preserve stCurrencyLabel(stCurrencyLabel.Length)
+                                ReDim Preserve stCurrencyValue(stCurrencyValue.Length)
 
                                 intCurrency(intCurrency.Length - 1) = Val(dSData.Tables("dgvExchange").rows(intItemNo)("ExchToId") & "")
                                 stCurrencyLabel(stCurrencyLabel.Length - 1) = dSData.Tables("dgvExchange").rows(intItemNo)("dgvColExTo") & ""
