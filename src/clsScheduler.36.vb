@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 Partial Public Class clsScheduler
     Public Sub ShowVisitReportFromAppointment(ByVal RowIndex As Integer)
-        Dim Arr() As Object, CReport As DataTable = Nothing, FM As frmVisitReport, CompPresentID As Integer, sqlstr2 As String
+        Dim Arr() As Object, CReport As DataTable = Nothing, FM As frmVisitReport = Nothing, CompPresentID As Integer, sqlstr2 As String
         Try
             FM = New frmVisitReport
             FM.ClassObject = Me
@@ -74,7 +74,7 @@ Partial Public Class clsScheduler
             If FM.DialogResult = Windows.Forms.DialogResult.OK Then
                 ' The change flag is set only when the dialog is confirmed.
                 DataChange = True
-                If mfrm.dgvAppointment.Item("dgvColButton", RowIndex).Tag Is Nothing Then
+                If RowIndex >= mfrm.dgvAppointment.rows.count OrElse mfrm.dgvAppointment.Item("dgvColButton", RowIndex).Tag Is Nothing Then
                     ReDim Arr(mfrm.dgvVReport.Columns.Count)
                     ' The new report row is inserted before the grid's last row, and the ReDim
                     ' array has Columns.Count + 1 slots. With 3 rows (2 data rows plus the last),
@@ -84,7 +84,7 @@ Partial Public Class clsScheduler
                     CompPresentID = mfrm.dgvVReport.Rows.count - 2
                     ' The report row index is stored on the appointment, so reopening this
                     ' appointment edits the same row instead of adding another.
-                    mfrm.dgvAppointment.Item("dgvColButton", RowIndex).Tag = CompPresentID
+                    If RowIndex < mfrm.dgvAppointment.rows.count Then mfrm.dgvAppointment.Item("dgvColButton", RowIndex).Tag = CompPresentID
                 Else
                     CompPresentID = Val(mfrm.dgvAppointment.Item("dgvColButton", RowIndex).Tag & "")
                 End If
@@ -124,6 +124,8 @@ Partial Public Class clsScheduler
             ' Any failure only shows a warning. A report row filled partway keeps whatever was
             ' written before the error.
             ShowMessage(ex.Message, "Warning")
+        Finally
+            If FM IsNot Nothing Then FM.Dispose()
         End Try
     End Sub
 
