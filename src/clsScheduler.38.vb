@@ -70,6 +70,9 @@ Partial Public Class clsScheduler
                 With mfrm
                     ' Editing the last row appends a new one, so the grid keeps a trailing empty
                     ' row for the next visit.
+                    If .dgvVReport.rows.count = RowIndex Then
+                        .dgvVReport.rows.add()
+                    End If
                     If .dgvVReport.rows.count - 1 = RowIndex Then
                         .dgvVReport.rows.add()
                     End If
@@ -102,6 +105,7 @@ Partial Public Class clsScheduler
                     .dgvvReport.Item("dgvColRecommendation", RowIndex).value = Frm.TxtRecommendation.Text
                 End With
             End If
+            Frm.Dispose()
 
         Catch ex As Exception
             ShowMessage(ex.Message, "Warning")
