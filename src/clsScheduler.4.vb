@@ -10,10 +10,10 @@ Partial Public Class clsScheduler
                     ' Only rows whose shown value is missing from the combo list are reset from
                     ' their tag.
                     If dgv.Columns(pColumnName).items.indexof(dgv.item(pColumnName, lngCounter).value) < 0 Then '*******This condition to avoid error in case of value not selected in combo box******
-                        If Not Array.IndexOf(Arr, dgv.item(pColumnName, lngCounter).tag & "") < 0 Then
+                        If Not Array.IndexOf(Arr, CInt(Val(dgv.item(pColumnName, lngCounter).tag & ""))) < 0 Then
                             ' This relies on position i in Arr matching item i of the column's
                             ' combo list.
-                            dgv.item(pColumnName, lngCounter).value = dgv.Columns(pColumnName).items(Array.IndexOf(Arr, dgv.item(pColumnName, lngCounter).tag & ""))
+                            dgv.item(pColumnName, lngCounter).value = dgv.Columns(pColumnName).items(Array.IndexOf(Arr, CInt(Val(dgv.item(pColumnName, lngCounter).tag & ""))))
                         End If
                     End If
                 End If
