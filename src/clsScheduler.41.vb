@@ -97,6 +97,8 @@ Partial Public Class clsScheduler
                 Else
                     frm.ShowDialog(mfrm)
                 End If
+                frm.Dispose()
+                ds.Dispose()
             Else
                 MsgBox("Report cannot be displayed as no records exist.")
             End If
