@@ -96,6 +96,7 @@ Partial Public Class clsScheduler
 
             dt.Dispose()
         Catch ex As Exception
+            ShowMessage(ex.Message, "Warning")
         End Try
     End Function
 
