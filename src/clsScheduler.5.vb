@@ -32,7 +32,7 @@ Partial Public Class clsScheduler
                     Cmd.Parameters.AddWithValue("?", Convert.ToString(dgv.Item("dgvColName", intRowId).Value))
                     Cmd.ExecuteNonQuery()
                     Cmd.Parameters.Clear()
-                    If Val(dgv.Item("dgvColId", intRowId).Value) = 0 Then
+                    If Val(dgv.Item("dgvColId", intRowId).Value) = 0 Or blnSaveAs Then
                         dgv.Item("dgvColId", intRowId).Value = lngCustRecord
                     End If
                 Else
