@@ -114,7 +114,7 @@ Partial Public Class clsScheduler
 
                         Cmd.ExecuteNonQuery()
                      End If
-                     If Val(.Item("dgvColId", LVCount).Value & "") = 0 Then _
+                     If Val(.Item("dgvColId", LVCount).Value & "") = 0 And (blnRollBack Or Trim(.Item("dgvColName", LVCount).Value & "") <> "") Then _
                           .Item("dgvColId", LVCount).Value = lngmaxId
                   End If
                Else
