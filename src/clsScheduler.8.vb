@@ -104,7 +104,11 @@ Partial Public Class clsScheduler
                                 Val(.item("dgvColCompany", intRowCt).tag & "") & ",'" & FormatString(.item("dgvColSubject", intRowCt).value & "") & "',"
                                 If .item("dgvColButton", intRowCt).Tag IsNot Nothing Then
                                     If mfrm.dgvVReport.Item("dgvColId", CInt(.item("dgvColButton", intRowCt).Tag & "")).value Is Nothing Then
-                                        sqlstr &= Val(dSData.Tables("dgvVReport").Rows(.item("dgvColButton", intRowCt).Tag & "")("dgvColId") & "") & ","
+                                        If dSData.Tables("dgvVReport").Rows.Count > CInt(.item("dgvColButton", intRowCt).Tag & "") Then
+                                            sqlstr &= Val(dSData.Tables("dgvVReport").Rows(.item("dgvColButton", intRowCt).Tag & "")("dgvColId") & "") & ","
+                                        Else
+                                            sqlstr &= "0,"
+                                        End If
                                     Else
                                         sqlstr &= Val(mfrm.dgvVReport.Item("dgvColId", CInt(.item("dgvColButton", intRowCt).Tag & "")).value & "") & ","
                                     End If
@@ -116,8 +120,8 @@ Partial Public Class clsScheduler
                                 Cmd.ExecuteNonQuery()
                                 ' Writing the new id back makes the next save update this row
                                 ' instead of inserting it again. On save-as, a row that already
-                                ' had an id keeps its old one.
-                                If Val(.item("dgvColId", intRowCt).value & "") = 0 Then
+                                ' had an id takes the new one.
+                                If Val(.item("dgvColId", intRowCt).value & "") = 0 Or blnSaveAs Then
                                     .item("dgvColId", intRowCt).value = intRowCount
                                 End If
                             End If
