@@ -122,8 +122,8 @@ Partial Public Class clsScheduler
                                             strQuery = strSql(0) & strSql(1) & strSql(2) & strSql(3) & strSql(4) & strSql(5) & strSql(6) & strSql(7) & strSql(8) & strSql(9) & strSql(10) & strSql(11) & strSql(12) & strSql(13) & strSql(14) & strSql(15) & strSql(16) & strSql(17) & strSql(18) & strSql(19) & strSql(20) & strSql(21) & strSql(22)
 
                                             ExecuteExpenceText(Cmd, strQuery, _
-                                                               CStr(dSData.Tables("dgvExpense").Rows(Ctr).Item("dgvColDesc")), _
-                                                               CStr(dSData.Tables("dgvExpense").Rows(Ctr).Item("dgvColRemark")))
+                                                               dSData.Tables("dgvExpense").Rows(Ctr).Item("dgvColDesc") & "", _
+                                                               dSData.Tables("dgvExpense").Rows(Ctr).Item("dgvColRemark") & "")
                                             blnInsert = True
                                         End If
                                     End If
