@@ -119,7 +119,7 @@ Public Class frmFind
             ' the search.
             If sender.name = dgvGrid.Name Then
                 Call OK_Button_Click(OK_Button, Nothing)
-            Else
+            ElseIf Not dgvGrid.ContainsFocus Then
                 Call cmdFind_Click(cmdFind, Nothing)
             End If
         End If
@@ -157,7 +157,7 @@ Public Class frmFind
                 Call RefreshGrid()
             End If
         Catch ex As Exception
-
+            ShowMessage(ex.Message, "Warning")
         End Try
     End Sub
     Private Sub dgvGrid_RowStateChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowStateChangedEventArgs) Handles dgvGrid.RowStateChanged
