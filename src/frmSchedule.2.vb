@@ -60,7 +60,7 @@ Partial Public Class frmSchedule
 
     Public WriteOnly Property ClassObject(ByVal vNewValue As Object) As Object
         Set(ByVal value As Object)
-            ObjCls = vNewValue
+            ObjCls = value
         End Set
     End Property
 
