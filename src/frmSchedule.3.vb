@@ -27,6 +27,7 @@ Partial Public Class frmSchedule
                             ' Resetting SelectedIndex raises this event again. That second run
                             ' sees the old id, skips the checks and only refreshes the labels.
                             CmbBaseCurrency.SelectedIndex = Array.IndexOf(ObjCls.ArrCurrency, StrBaseCurrId)
+                            blnExecute = blnOldValue
                             Exit Sub
                         End If
                     Next
@@ -35,15 +36,13 @@ Partial Public Class frmSchedule
                     If Val(txtTotal.Text & "") > 0 Then
                         ModCommon.ShowMessage("You cannot change the base currency unless you delete its transactions.", "Warning")
                         CmbBaseCurrency.SelectedIndex = Array.IndexOf(ObjCls.ArrCurrency, StrBaseCurrId)
+                        blnExecute = blnOldValue
                         Exit Sub
                     End If
 
-                    ' After the loop, intLoop equals dgvCOH.Rows.Count. The new base is stored
-                    ' only when that count exceeds the last dgvExpense row index.
-                    If intLoop > dgvExpense.Rows.Count - 1 Then
-                        StrBaseCurrancy = CmbBaseCurrency.Text
-                        StrBaseCurrId = ObjCls.ArrCurrency(CmbBaseCurrency.SelectedIndex)
-                    End If
+                    ' No check blocked the change, so the new base is stored.
+                    StrBaseCurrancy = CmbBaseCurrency.Text
+                    StrBaseCurrId = ObjCls.ArrCurrency(CmbBaseCurrency.SelectedIndex)
                     ' DataChange is set only when blnExecute was off on entry. A change made while
                     ' the form is already executing does not mark the schedule as edited.
                     If blnOldValue <> True Then
