@@ -220,7 +220,7 @@ Partial Public Class frmSchedule
                 pGrid.CurrentCell = pGrid.Item(1, Row)
             End If
         Catch ex As Exception
-
+            ShowMessage(ex.Message, "Warning")
         End Try
     End Sub
     ''' <summary>
