@@ -48,6 +48,7 @@ Partial Public Class frmSchedule
                 End If
             End If
         Catch ex As Exception
+            blnExecute = iFlag
             Call ShowMessage(ex.Message, "Warning")
         End Try
     End Sub
@@ -84,7 +85,7 @@ Partial Public Class frmSchedule
                                     sender.CurrentCell = sender.Item("dgvColDate", e.RowIndex)
                                     e.Cancel = True
                                     TCSchedule.SelectedIndex = 0
-                                    DGVAdvance.CommitEdit(DataGridViewDataErrorContexts.CurrentCellChange)
+                                    DGVAdvance.CancelEdit()
                                     sender.Focus()
                                 Else
                                     sender.CurrentCell = sender.Item("dgvColDate", e.RowIndex)
