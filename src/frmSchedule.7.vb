@@ -51,6 +51,7 @@ Partial Public Class frmSchedule
     ''' are set to match the row's new state.
     ''' </summary>
     Private Sub DGVAdvance_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVAdvance.CellDoubleClick, dgvExchange.CellDoubleClick, dgvExpense.CellDoubleClick, dgvFlight.CellDoubleClick, dgvHotel.CellDoubleClick, dgvAppointment.CellDoubleClick, dgvVReport.CellDoubleClick
+        If sender.CurrentCell Is Nothing Then Exit Sub
         If sender.CurrentCell.OwningColumn.Name = "dgvColsno" Then
             ' Deselects only when the row is selected and the grid is in full-row mode. Any other
             ' state selects the row.
