@@ -92,7 +92,7 @@ Public Class frmUpdate
                     End
             End Select
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         Me.Cursor = Cursors.Default
     End Sub
