@@ -181,10 +181,10 @@ Namespace Global.System.Data.OleDb
                     result.Append(sql, i, j - i + 1)
                     i = j + 1
                 ElseIf c = "#"c Then
-                    ' #date# literal, written by the program from Now in the current culture.
+                    ' #date# literal, read month first whatever the culture, as Jet reads it.
                     j = sql.IndexOf("#"c, i + 1)
                     If j < 0 Then Throw New Exception("Syntax error in date in query expression '" & sql.Substring(i) & "'.")
-                    Dim value As Object = ToIsoDate(sql.Substring(i + 1, j - i - 1))
+                    Dim value As Object = ToIsoDate(sql.Substring(i + 1, j - i - 1), CultureInfo.InvariantCulture)
                     If value Is Nothing Then Throw New Exception("Syntax error in date in query expression '" & sql.Substring(i, j - i + 1) & "'.")
                     result.Append("'").Append(value).Append("'")
                     i = j + 1
@@ -432,14 +432,14 @@ Namespace Global.System.Data.OleDb
             Return Convert.ChangeType(value, columnType, CultureInfo.InvariantCulture)
         End Function
 
-        ' Jet's reading of a value as a date: text in the current culture (or invariant), or a
-        ' number of days since 30 Dec 1899. Gives the ISO text, or Nothing when it is no date.
-        Friend Shared Function ToIsoDate(ByVal value As Object) As Object
+        ' Jet's reading of a value as a date: text in the given culture, else the current one (or
+        ' invariant), or a number of days since 30 Dec 1899. Gives the ISO text, or Nothing when it is no date.
+        Friend Shared Function ToIsoDate(ByVal value As Object, Optional ByVal culture As CultureInfo = Nothing) As Object
             Dim result As DateTime
             If TypeOf value Is String Then
                 Dim text As String = CStr(value).Trim()
                 If Not DateTime.TryParseExact(text, IsoDate, CultureInfo.InvariantCulture, DateTimeStyles.None, result) AndAlso _
-                   Not DateTime.TryParse(text, CultureInfo.CurrentCulture, DateTimeStyles.AllowWhiteSpaces, result) AndAlso _
+                   Not DateTime.TryParse(text, If(culture, CultureInfo.CurrentCulture), DateTimeStyles.AllowWhiteSpaces, result) AndAlso _
                    Not DateTime.TryParse(text, CultureInfo.InvariantCulture, DateTimeStyles.AllowWhiteSpaces, result) Then
                     Return Nothing
                 End If
