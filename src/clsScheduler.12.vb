@@ -79,7 +79,7 @@ Partial Public Class clsScheduler
                             Cmd.CommandText = SQLStmt1
                             Cmd.ExecuteNonQuery()
                         End If
-                        If Val(.Item("dgvColId", i).Value & "") = 0 And bInsert Then
+                        If (Val(.Item("dgvColId", i).Value & "") = 0 Or blnSaveAs) And bInsert Then
                             .Item("dgvColId", i).Value = lngNewId
 
                         End If
