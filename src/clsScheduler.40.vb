@@ -181,6 +181,8 @@ Partial Public Class clsScheduler
                 Else
                     rptviewer.ShowDialog(mfrm)
                 End If
+                rptviewer.Dispose()
+                RSData.Dispose()
             Else
                 MsgBox("Report cannot be displayed as no records exist.")
             End If
@@ -242,6 +244,8 @@ Partial Public Class clsScheduler
                 Else
                     rptviewer.ShowDialog(mfrm)
                 End If
+                rptviewer.Dispose()
+                RSData.Dispose()
             Else
                 MsgBox("Report cannot be displayed as no records exist.")
             End If
@@ -305,6 +309,8 @@ Partial Public Class clsScheduler
                 Else
                     rptviewer.ShowDialog(mfrm)
                 End If
+                rptviewer.Dispose()
+                RSData.Dispose()
             Else
                 MsgBox("Report cannot be displayed as no records exist.")
             End If

@@ -169,6 +169,8 @@ Partial Public Class clsScheduler
                 Else
                     frm.ShowDialog(mfrm)
                 End If
+                frm.Dispose()
+                ds.Dispose()
             Else
                 MsgBox("Report cannot be displayed as no records exist.")
             End If
@@ -242,6 +244,8 @@ Partial Public Class clsScheduler
                 Else
                     frm.ShowDialog(mfrm)
                 End If
+                frm.Dispose()
+                ds.Dispose()
             Else
                 MsgBox("Report cannot be displayed as no records exist.")
             End If
@@ -301,6 +305,8 @@ Partial Public Class clsScheduler
                 Else
                     frm.ShowDialog(mfrm)
                 End If
+                frm.Dispose()
+                ds.Dispose()
             Else
                 MsgBox("Report cannot be displayed as no records exist.")
             End If
@@ -407,6 +413,8 @@ Partial Public Class clsScheduler
                 Else
                     frm.ShowDialog(mfrm)
                 End If
+                frm.Dispose()
+                ds.Dispose()
             Else
                 MsgBox("Report cannot be displayed as no records exist.")
             End If
