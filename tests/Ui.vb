@@ -11,6 +11,7 @@ Public Class Ui
 
     Private ReadOnly mAnswers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private ReadOnly mSeen As New List(Of String)
+    Private ReadOnly mShown As New HashSet(Of Form)
     Private WithEvents mTimer As New System.Windows.Forms.Timer With {.Interval = 100}
     Private ReadOnly mDeadline As Date
     Public Shared Folder As String
@@ -68,6 +69,7 @@ Public Class Ui
     Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
         If Now > mDeadline Then TimeUp()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            mShown.Add(f)
             If Not f.Modal OrElse Not f.Visible OrElse f.Tag Is "answered" Then Continue For
             For Each a In mAnswers
                 If a.Key(f) Then
@@ -119,7 +121,9 @@ Public Class Ui
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mTimer.Stop()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+        ' Dialogs the program closes but never disposes are disposed too: Mono keeps a shown form
+        ' until the runner unloads the tests, and finalizing it with its owner then can time out.
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Concat(mShown).Distinct().ToList()
             f.Dispose()
         Next
         ' Finalizers run now, while the UI thread is alive, not when the runner unloads the tests.
