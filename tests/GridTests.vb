@@ -73,6 +73,7 @@ Public Class GridTests
             Assert.Equal("250.00", g.Item("dgvColAmount", 0).Value)
             Assert.Equal("EUR", g.Item("dgvColCurrency", 0).Value)
             Assert.Equal(Today, g.Item("dgvColDate", 0).Value)
+            Assert.Equal({"EUR"}, frm.dgvCOH.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("dgvColCurrency").Value & ""))
             Assert.False(ui.TimedOut)
         End Using
     End Sub

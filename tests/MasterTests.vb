@@ -72,6 +72,35 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub RateTypedBeforeItsSeparatorIsSavedUnderADayFirstCulture()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Using ui As New Ui
+                Dim frm = StartTests.StartFresh(ui)
+                OnList(ui, frm.TsmCurrencyList, Sub(f)
+                                                    ui.Answer(Of TripTotal.DEntryMaster)(Sub(d)
+                                                                                             d.TxtName.Text = "USD"
+                                                                                             d.TxtRate.Text = "1.5"
+                                                                                             d.TxtRate.SelectionStart = 1
+                                                                                             ' The key goes to the handler; a key it leaves is put in as the box does.
+                                                                                             Dim key As New KeyPressEventArgs("2"c)
+                                                                                             GetType(TextBox).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d.TxtRate, {key})
+                                                                                             If Not key.Handled Then d.TxtRate.SelectedText = "2"
+                                                                                             d.OK_Button.PerformClick()
+                                                                                         End Sub)
+                                                    f.tsmNew.PerformClick()
+                                                End Sub)
+                Assert.Equal(12.5, CDbl(Ui.Scalar("select Curr_Rate from CurrencyMaster where Curr_Name='USD'")))
+                Assert.Equal(Today.ToString("yyyy-MM-dd"), Ui.Scalar("select substr(ModifiedDate,1,10) from CurrencyMaster where Curr_Name='USD'"))
+                Assert.False(ui.TimedOut)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CurrencyListRefusesADuplicateTheHomeCurrencyAndACurrencyInUse()
         Using ui As New Ui
             Dim frm = StartTests.StartFresh(ui)

@@ -157,6 +157,34 @@ Public Class TripTests
     End Sub
 
     <Fact>
+    Public Sub EnterInTheSearchListLoadsTheChosenTrip()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            SaveTrip(frm, "Vienna")
+            frm.tsbNew.PerformClick()
+            SaveTrip(frm, "Prague", "Beta")
+            frm.tsbNew.PerformClick()
+            Dim chosen As String = ""
+            ui.Answer(Of TripTotal.frmFind)(Sub(f)
+                                                f.txtFilter.Text = "a"
+                                                f.cmdFind.PerformClick()
+                                                f.dgvGrid.Focus()
+                                                f.dgvGrid.CurrentCell = f.dgvGrid.Item(1, 1)
+                                                For Each c As DataGridViewCell In f.dgvGrid.Rows(1).Cells
+                                                    If c.Value & "" = "Vienna" Or c.Value & "" = "Prague" Then chosen = c.Value
+                                                Next
+                                                ' With KeyPreview the form sees Enter first, then the grid.
+                                                Dim key As New KeyEventArgs(Keys.Enter)
+                                                GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {key})
+                                                GetType(DataGridView).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.dgvGrid, {key})
+                                            End Sub)
+            frm.tsbFind.PerformClick()
+            Assert.NotEqual("", chosen)
+            Assert.Equal(chosen, frm.TxtSchNo.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExitWithChangesAsksYesNoCancel()
         Using ui As New Ui
             Dim frm = StartTests.StartFresh(ui)
