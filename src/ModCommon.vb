@@ -303,7 +303,7 @@ Module ModCommon
                     mFrm.ButtonStatus("tsbNext") = False
                     pFrm.TsmSave.enabled = False
                     pFrm.Tsbdelete.enabled = False
-                Case 10
+                Case gFind
                     mFrm.ButtonStatus("tsbNew") = True
                     mFrm.ButtonStatus("tsbSave") = False
                     mFrm.ButtonStatus("tsbPrint") = True
@@ -313,7 +313,7 @@ Module ModCommon
                     mFrm.ButtonStatus("tsbPrevious") = True
                     mFrm.ButtonStatus("tsbNext") = True
                     pFrm.TsmSave.enabled = False
-                Case 3
+                Case gSave
                     mFrm.ButtonStatus("tsbNew") = True
                     mFrm.ButtonStatus("tsbSave") = False
                     mFrm.ButtonStatus("tsbPrint") = True
@@ -323,10 +323,10 @@ Module ModCommon
                     mFrm.ButtonStatus("tsbPrevious") = True
                     mFrm.ButtonStatus("tsbNext") = True
                     pFrm.TsmSave.enabled = False
-                Case 4
+                Case gCancel
                     mFrm.ButtonStatus("tsbNew") = True
                     mFrm.ButtonStatus("tsbSave") = False
-                    ' Case 4 is the only case that disables Print, Report and Delete.
+                    ' gCancel is the only case that disables Print, Report and Delete.
                     mFrm.ButtonStatus("tsbPrint") = False
                     mFrm.ButtonStatus("tsbReport") = False
                     mFrm.ButtonStatus("tsbDelete") = False

@@ -206,7 +206,7 @@ Partial Public Class clsScheduler
                 mfrm.tsbdelete.enabled = True
                 ' Marks the loaded values as unchanged so they do not count as unsaved edits.
                 DataChange = False
-                EnableButtons(mfrm, 10)
+                EnableButtons(mfrm, gFind)
                 mfrm.blnExecute = False
                 ' The Finally block still runs after this exit and resets the flags and the
                 ' cursor.

@@ -142,7 +142,7 @@ Partial Public Class clsScheduler
                     ClearControls()
 
                     'Re-enable the Buttons And Toolbar Menus.
-                    ModCommon.EnableButtons(mfrm, 10)
+                    ModCommon.EnableButtons(mfrm, gFind)
 
                     'Reset The Recid Here.
                     lngRecordId = 0

@@ -102,7 +102,7 @@ Partial Public Class clsScheduler
                 ClearControls()
                 lngRecordId = varSelectRecord
                 AssignControlls()
-                EnableButtons(mfrm, 10)
+                EnableButtons(mfrm, gFind)
             End If
             ObjDataTable.dispose()
             ObjDataTable = Nothing

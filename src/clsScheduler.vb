@@ -106,7 +106,7 @@ Partial Public Class clsScheduler
 
             ClearControls()
 
-            EnableButtons(mfrm, 1)
+            EnableButtons(mfrm, TransMode.Viewdata)
             mfrm.ButtonStatus("tsbNew") = True
 
             ' Runs on every load, so a passed pSch_id replaces whatever record this leaves

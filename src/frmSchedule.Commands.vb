@@ -277,7 +277,7 @@ Partial Public Class frmSchedule
                         End If
                     End If
                     ObjCls.ClearControls()
-                    ModCommon.EnableButtons(Me, 1)
+                    ModCommon.EnableButtons(Me, TransMode.Viewdata)
                     ObjCls.PreviousRecord()
                     txtSchNo.Focus()
                 ElseIf (.name = tsbDelete.Name) Then
@@ -292,7 +292,7 @@ Partial Public Class frmSchedule
 
                 ElseIf (.name = tsbSave.Name) Then
                     If ObjCls.SaveTransaction(True, False) = True Then
-                        ModCommon.EnableButtons(Me, 3)
+                        ModCommon.EnableButtons(Me, gSave)
 
                     End If
                 ElseIf (.name = TsmSaveAs.Name) Then
@@ -303,7 +303,7 @@ Partial Public Class frmSchedule
                         txtSchNo.Text = CopyDialog.txtSchNo.Text
                         If ObjCls.SaveTransaction(True, True) = True Then
                             ObjCls.AssignControlls()
-                            ModCommon.EnableButtons(Me, 3)
+                            ModCommon.EnableButtons(Me, gSave)
                         End If
                     End If
                 ElseIf (.name = tsbPrevious.Name) Or (.name = tsbNext.Name) Then
