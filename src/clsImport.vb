@@ -24,22 +24,22 @@ Partial Public Class clsImport
             intEmpId = EmpId
             frm = New frmImport
 
-            ' Each row pairs with the same row in columnDetails122: (cell type, header) with
+            ' Each row pairs with the same row in columnDetailsDGV1: (cell type, header) with
             ' (column name, width). Both arrays must keep the same order and length.
-            Dim columnNames122(,) As String = {{"ColSelect", ""}, {"TextBox", "Schedule No."}, {"TextBox", "Schedule Name"}, {"TextBox", "From"}, {"TextBox", "To"}, {"TextBox", "Base Currency"}}
-            Dim columnDetails122(,) As String = {{"dgvColSelect", ""}, {"dgvId", "75"}, {"dgvName", "100"}, {"dgvFrom", "75"}, {"dgvTo", "75"}, {"dgvCurrency", "75"}}
-            ModCommon.addColumns(DirectCast(frm.DGV1, DataGridView), columnNames122, columnDetails122)
+            Dim columnNamesDGV1(,) As String = {{"ColSelect", ""}, {"TextBox", "Schedule No."}, {"TextBox", "Schedule Name"}, {"TextBox", "From"}, {"TextBox", "To"}, {"TextBox", "Base Currency"}}
+            Dim columnDetailsDGV1(,) As String = {{"dgvColSelect", ""}, {"dgvId", "75"}, {"dgvName", "100"}, {"dgvFrom", "75"}, {"dgvTo", "75"}, {"dgvCurrency", "75"}}
+            ModCommon.addColumns(DirectCast(frm.DGV1, DataGridView), columnNamesDGV1, columnDetailsDGV1)
             frm.DGV1.Columns("dgvName").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
             frm.DGV1.RowHeadersVisible = False
 
-            Dim columnNames123(,) As String = {{"TextBox", "Schedule No."}, {"TextBox", "Schedule Name"}, {"TextBox", "Schedule Name Exists"}, {"TextBox", "Mismatch"}, {"ComboBox", "Action"}, _
+            Dim columnNamesDGV2(,) As String = {{"TextBox", "Schedule No."}, {"TextBox", "Schedule Name"}, {"TextBox", "Schedule Name Exists"}, {"TextBox", "Mismatch"}, {"ComboBox", "Action"}, _
                                             {"TextBox", "Import As"}, _
                                             {"ColSelect", "Advance"}, {"ColSelect", "Exchange"}, {"ColSelect", "Expense"}, {"ColSelect", "Appointment"}}
 
-            Dim columnDetails123(,) As String = {{"dgvId", "65"}, {"dgvName", "95"}, {"dgvExist", "90"}, {"dgvStatus", "65"}, {"dgvAction", "80"}, _
+            Dim columnDetailsDGV2(,) As String = {{"dgvId", "65"}, {"dgvName", "95"}, {"dgvExist", "90"}, {"dgvStatus", "65"}, {"dgvAction", "80"}, _
                                             {"dgvSname", "95"}, {"dgvAdvance", "65"}, {"dgvExchange", "65"}, {"dgvExpense", "65"}, {"dgvAppointment", "70"}}
 
-            ModCommon.addColumns(DirectCast(frm.DGV2, DataGridView), columnNames123, columnDetails123)
+            ModCommon.addColumns(DirectCast(frm.DGV2, DataGridView), columnNamesDGV2, columnDetailsDGV2)
             ' False keeps "Overwrite" in the column's list, giving Create New, Overwrite, Skip.
             LoadAction(frm.dgv2.columns("dgvAction"), False)
             frm.DGV2.RowHeadersVisible = False
