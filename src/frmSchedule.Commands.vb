@@ -5,8 +5,8 @@ Partial Public Class frmSchedule
 
     ''' <summary>
     ''' Changes to the base currency are refused while any cash-on-hand row or the total still holds
-    ''' amounts in it. blnExecute is saved first so it can be restored at the end of the accepted
-    ''' path.
+    ''' amounts in it. blnExecute is saved first so it can be restored when the change is accepted
+    ''' or refused.
     ''' </summary>
     Private Sub CmbBaseCurrency_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbBaseCurrency.SelectedIndexChanged
         Dim blnOldValue As Boolean = blnExecute
