@@ -5,8 +5,8 @@ Partial Public Class frmSchedule
 
     ''' <summary>
     ''' Changes to the base currency are refused while any cash-on-hand row or the total still holds
-    ''' amounts in it. blnExecute is saved first so it can be restored at the end of the accepted
-    ''' path.
+    ''' amounts in it. blnExecute is saved first so it can be restored when the change is accepted
+    ''' or refused.
     ''' </summary>
     Private Sub CmbBaseCurrency_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbBaseCurrency.SelectedIndexChanged
         Dim blnOldValue As Boolean = blnExecute
@@ -27,6 +27,7 @@ Partial Public Class frmSchedule
                             ' Resetting SelectedIndex raises this event again. That second run
                             ' sees the old id, skips the checks and only refreshes the labels.
                             CmbBaseCurrency.SelectedIndex = Array.IndexOf(ObjCls.ArrCurrency, StrBaseCurrId)
+                            blnExecute = blnOldValue
                             Exit Sub
                         End If
                     Next
@@ -35,15 +36,13 @@ Partial Public Class frmSchedule
                     If Val(txtTotal.Text & "") > 0 Then
                         ModCommon.ShowMessage("You cannot change the base currency unless you delete its transactions.", "Warning")
                         CmbBaseCurrency.SelectedIndex = Array.IndexOf(ObjCls.ArrCurrency, StrBaseCurrId)
+                        blnExecute = blnOldValue
                         Exit Sub
                     End If
 
-                    ' After the loop, intLoop equals dgvCOH.Rows.Count. The new base is stored
-                    ' only when that count exceeds the last dgvExpense row index.
-                    If intLoop > dgvExpense.Rows.Count - 1 Then
-                        StrBaseCurrancy = CmbBaseCurrency.Text
-                        StrBaseCurrId = ObjCls.ArrCurrency(CmbBaseCurrency.SelectedIndex)
-                    End If
+                    ' No check blocked the change, so the new base is stored.
+                    StrBaseCurrancy = CmbBaseCurrency.Text
+                    StrBaseCurrId = ObjCls.ArrCurrency(CmbBaseCurrency.SelectedIndex)
                     ' DataChange is set only when blnExecute was off on entry. A change made while
                     ' the form is already executing does not mark the schedule as edited.
                     If blnOldValue <> True Then
@@ -278,7 +277,7 @@ Partial Public Class frmSchedule
                         End If
                     End If
                     ObjCls.ClearControls()
-                    ModCommon.EnableButtons(Me, 1)
+                    ModCommon.EnableButtons(Me, TransMode.Viewdata)
                     ObjCls.PreviousRecord()
                     txtSchNo.Focus()
                 ElseIf (.name = tsbDelete.Name) Then
@@ -293,7 +292,7 @@ Partial Public Class frmSchedule
 
                 ElseIf (.name = tsbSave.Name) Then
                     If ObjCls.SaveTransaction(True, False) = True Then
-                        ModCommon.EnableButtons(Me, 3)
+                        ModCommon.EnableButtons(Me, gSave)
 
                     End If
                 ElseIf (.name = TsmSaveAs.Name) Then
@@ -304,7 +303,7 @@ Partial Public Class frmSchedule
                         txtSchNo.Text = CopyDialog.txtSchNo.Text
                         If ObjCls.SaveTransaction(True, True) = True Then
                             ObjCls.AssignControlls()
-                            ModCommon.EnableButtons(Me, 3)
+                            ModCommon.EnableButtons(Me, gSave)
                         End If
                     End If
                 ElseIf (.name = tsbPrevious.Name) Or (.name = tsbNext.Name) Then
