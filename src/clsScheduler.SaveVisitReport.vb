@@ -29,7 +29,7 @@ Partial Public Class clsScheduler
                                                 & lngNewId & "," _
                                                 & lngRecordId & "," _
                                                 & CStr(Val(dSData.Tables("dgvVReport").Rows(i).Item("LocationId") & "")) & ",'" _
-                                                & Format(CDate(dSData.Tables("dgvVReport").Rows(i).Item("dgvColDate")), My.Application.Culture.DateTimeFormat.ShortDatePattern.ToString & " " & My.Application.Culture.DateTimeFormat.ShortTimePattern.ToString) & "'," & CStr(Val(dSData.Tables("dgvVReport").Rows(i).Item("LocationId") & "")) & ",'" _
+                                                & Format(CDate(dSData.Tables("dgvVReport").Rows(i).Item("dgvColDate")), My.Application.Culture.DateTimeFormat.ShortDatePattern.ToString & " " & My.Application.Culture.DateTimeFormat.ShortTimePattern.ToString) & "'," & CStr(Val(dSData.Tables("dgvVReport").Rows(i).Item("CompanyId") & "")) & ",'" _
                                                 & FormatString(CStr(dSData.Tables("dgvVReport").Rows(i).Item("dgvColCompPresent"))) & "','" _
                                                 & FormatString(CStr(dSData.Tables("dgvVReport").Rows(i).Item("dgvColAgent"))) & "','" _
                                                 & FormatString(CStr(dSData.Tables("dgvVReport").Rows(i).Item("dgvColAgPresent"))) & "','" _
