@@ -111,7 +111,7 @@ Public Class frmMasterList
                         End If
 
                     Case "Employee"
-                        strSelect = "select Emp_Id as dgvColId,Emp_Name as dgvColName,Emp_Code as dgvColCode,Emp_IsDefault" & _
+                        strSelect = "select Emp_Id as dgvColId,0 as GroupId,Emp_Name as dgvColName,Emp_Code as dgvColCode,Emp_IsDefault" & _
                                     " from  EmployeeMaster order by Emp_Name"
                         DTList = New DataTable
                         DAList = New OleDb.OleDbDataAdapter(strSelect, AccessConn)
@@ -208,6 +208,8 @@ Public Class frmMasterList
             dgv.EditMode = DataGridViewEditMode.EditProgrammatically
             dgv.ReadOnly = False
             dgv.Enabled = True
+            ' A reload with no current row builds the columns again, so the old ones go first.
+            dgv.Columns.Clear()
 
             Dim DVC
             DVC = New DataGridViewTextBoxColumn

@@ -154,6 +154,24 @@ Public Class MasterTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EmployeeListShowsTheEmployees()
+        Using ui As New Ui
+            Dim frm = StartTests.StartFresh(ui)
+            Dim shown As String = ""
+            ui.Answer(Of TripTotal.frmMasterList)(Sub(f)
+                                                       Application.DoEvents()
+                                                       shown = f.dgvList.Item("dgvColName", 0).Value & ""
+                                                       f.Close()
+                                                   End Sub)
+            Dim list As New TripTotal.frmMasterList
+            list.Show(frm, "Employee")
+            list.Dispose()
+            Assert.Equal("Asha Rao", shown)
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
     ''' <summary>Answers the next DEntryMaster: name, group (by its text, if given) and the extra fields, then OK.</summary>
     Private Shared Sub Enter(ByVal ui As Ui, ByVal pName As String, ByVal pGroup As String, Optional ByVal extra As Action(Of TripTotal.DEntryMaster) = Nothing)
         ui.Answer(Of TripTotal.DEntryMaster)(Sub(d)
