@@ -200,8 +200,9 @@ Partial Public Class frmSchedule
                         ' buffer.
                         If Not ArrdgvRow(J) Is Nothing Then
                             ' The dataset row is added before the grid row, using the source row's
-                            ' index.
-                            ObjCls.AddRowToDataset(pGrid.Name, ArrdgvRow(J).Index)
+                            ' index. A cut row has left the grid, and its dataset row with it, so it
+                            ' gets none.
+                            If ArrdgvRow(J).DataGridView Is pGrid Then ObjCls.AddRowToDataset(pGrid.Name, ArrdgvRow(J).Index)
                             ' After this call the new row sits at Count - 2, just above the last
                             ' row, which is where the loop below writes.
                             pGrid.Rows.AddCopy(pGrid.Rows.Count - 1)
