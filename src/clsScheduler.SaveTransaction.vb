@@ -143,8 +143,10 @@ Partial Public Class clsScheduler
                     mfrm.TsmSaveAs.enabled = True
                     mfrm.Tsbdelete.enabled = True
 
-                    ' Cleared only after every detail save succeeded.
+                    ' Cleared only after every detail save succeeded. The deleted ids are gone from
+                    ' the database now, so their list starts empty again.
                     blnDataChange = False 'Setting flag data changed false after saving data
+                    ReDim ArrDeletedRecord(7)
                     SaveTransaction = True
                 Catch Ex As Exception
                     ' A unique-index violation is reported as a duplicate schedule name. Exit

@@ -315,6 +315,18 @@ Public Class GridTests
             Assert.Equal(2, g.Rows.Count)
             frm.tsbSave.PerformClick()
             Assert.Equal(1L, Id("select count(*) from RecPayDetail"))
+            ' Cut and Paste put the row back whole, with no warning, and it is saved once.
+            g.CurrentCell = g.Item("dgvColSelect", 0)
+            DirectCast(g.CurrentCell, DataGridViewCheckBoxCell).EditingCellFormattedValue = True
+            g.NotifyCurrentCellDirty(True)
+            Click(g, "OnCellContentClick", 0, "dgvColSelect")
+            frm.TsmCut.PerformClick()
+            Assert.Equal(1, g.Rows.Count)
+            frm.TsmPaste.PerformClick()
+            Assert.Equal(250.0, CDbl(g.Item("dgvColAmount", 0).Value))
+            frm.tsbSave.PerformClick()
+            Assert.Equal(250.0, CDbl(Ui.Scalar("select RP_Amount from RecPayDetail")))
+            Assert.Equal(1L, Id("select count(*) from RecPayDetail"))
             Assert.False(ui.TimedOut)
         End Using
     End Sub
