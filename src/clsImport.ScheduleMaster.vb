@@ -20,11 +20,12 @@ Partial Public Class clsImport
             sCommand.CommandType = CommandType.Text
 
             ' The function stays False unless validation passes and every row is processed without
-            ' an exception.
+            ' an exception or a failed detail import.
             ScheduleMaster = False : intCount = 0
 
             If Validate(sCommand) Then
-
+                ' Every row is written in one transaction, so a failure leaves the data as it was.
+                sCommand.Transaction = AccessConn.BeginTransaction()
                 For rw = 0 To frm.DGV2.Rows.Count - 1
                     If Trim(frm.DGV2.Item("dgvAction", rw).Value.ToString.ToUpper() & "") <> "SKIP" Then
                         ' The grid row's dgvId is the schedule id in the imported data, not a
@@ -110,15 +111,16 @@ Partial Public Class clsImport
                             End If
                             ' Child rows are looked up by the imported id and written under the
                             ' local id intEId. For a new schedule, intEId is the id just
-                            ' generated.
-                            If frm.DGV2.Item("dgvExpense", rw).Value Then Expense(sCommand, frm.DGV2.Item("dgvId", rw).Value, intEId)
-                            If frm.DGV2.Item("dgvAdvance", rw).Value Then Advance(sCommand, frm.DGV2.Item("dgvId", rw).Value, intEId)
-                            If frm.DGV2.Item("dgvExchange", rw).Value Then ExchangeCurrency(sCommand, frm.DGV2.Item("dgvId", rw).Value, intEId)
-                            If frm.DGV2.Item("dgvAppointment", rw).Value Then Appointments(sCommand, frm.DGV2.Item("dgvId", rw).Value, intEId)
+                            ' generated. One that fails has shown its message, and the import stops.
+                            If frm.DGV2.Item("dgvExpense", rw).Value AndAlso Not Expense(sCommand, frm.DGV2.Item("dgvId", rw).Value, intEId) Then Exit Try
+                            If frm.DGV2.Item("dgvAdvance", rw).Value AndAlso Not Advance(sCommand, frm.DGV2.Item("dgvId", rw).Value, intEId) Then Exit Try
+                            If frm.DGV2.Item("dgvExchange", rw).Value AndAlso Not ExchangeCurrency(sCommand, frm.DGV2.Item("dgvId", rw).Value, intEId) Then Exit Try
+                            If frm.DGV2.Item("dgvAppointment", rw).Value AndAlso Not Appointments(sCommand, frm.DGV2.Item("dgvId", rw).Value, intEId) Then Exit Try
                             intCount = intCount + 1
                         End If
                     End If
                 Next
+                sCommand.Transaction.Commit()
                 ' This message appears even when the count is zero.
                 MsgBox(intCount & " Schedule(s) imported successfully.")
                 ScheduleMaster = True
@@ -126,9 +128,10 @@ Partial Public Class clsImport
 
         Catch ex As Exception
             ' On any error the message is shown and False is returned. Rows written before the
-            ' error are not undone here.
+            ' error are undone below.
             MsgBox(ex.Message)
         Finally
+            If Not ScheduleMaster AndAlso sCommand IsNot Nothing AndAlso sCommand.Transaction IsNot Nothing Then sCommand.Transaction.Rollback()
             If Not dv Is Nothing Then dv.Dispose() : dv = Nothing
 
         End Try

@@ -39,9 +39,34 @@ Namespace Global.System.Data.OleDb
             End If
         End Sub
 
+        ' Starts a local transaction. Until it ends, every command on this connection must carry it.
+        Public Function BeginTransaction() As OleDbTransaction
+            Pending = New OleDbTransaction With {.Connection = Me, .Sqlite = Sqlite.BeginTransaction()}
+            Return Pending
+        End Function
+        Friend Pending As OleDbTransaction
+
         ' Lets go of the pooled connections, so that the file can be deleted.
         Public Shared Sub ReleaseObjectPool()
             SqliteConnection.ClearAllPools()
+        End Sub
+    End Class
+
+    ' Once committed or rolled back it has no connection, and a command carrying it carries none.
+    Public Class OleDbTransaction
+        Friend Connection As OleDbConnection
+        Friend Sqlite As SqliteTransaction
+
+        Public Sub Commit()
+            Sqlite.Commit()
+            Connection.Pending = Nothing
+            Connection = Nothing
+        End Sub
+
+        Public Sub Rollback()
+            Sqlite.Rollback()
+            Connection.Pending = Nothing
+            Connection = Nothing
         End Sub
     End Class
 
@@ -66,6 +91,7 @@ Namespace Global.System.Data.OleDb
         Public Property CommandText As String = ""
         Public Property CommandType As Global.System.Data.CommandType = Global.System.Data.CommandType.Text
         Public Property Connection As OleDbConnection
+        Public Property Transaction As OleDbTransaction
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Function ExecuteNonQuery() As Integer
@@ -147,6 +173,11 @@ Namespace Global.System.Data.OleDb
         Friend Shared Function Prepare(ByVal source As OleDbCommand) As SqliteCommand
             If source.Connection Is Nothing OrElse source.Connection.Sqlite Is Nothing Then
                 Throw New InvalidOperationException("The command requires an open and available Connection. The connection's current state is closed.")
+            End If
+            Dim carried As OleDbTransaction = source.Transaction
+            If carried IsNot Nothing AndAlso carried.Connection Is Nothing Then carried = Nothing
+            If carried IsNot source.Connection.Pending Then
+                Throw New InvalidOperationException("The command must carry the connection's pending transaction, and only that one.")
             End If
             Dim command As New SqliteCommand(source.Connection.Sqlite)
             command.CommandText = Translate(source.CommandText, source.Parameters, command)

@@ -136,15 +136,21 @@ Public Class ImportTests
         End Using
     End Sub
 
+    ''' <summary>A fresh start with both trips imported as new.</summary>
+    Private Function StartWithBothTrips(ByVal ui As Ui) As TripTotal.frmSchedule
+        Dim frm = StartTests.StartFresh(ui)
+        OkBox(ui, "2 Schedule(s) imported successfully.")
+        Import(ui, frm, Sub(f)
+                            ChooseAll(f, MakeTts("first.tts", TripsXml("2026-03-06T00:00:00", "JPY", "500")))
+                            f.btnFinish.PerformClick()
+                        End Sub)
+        Return frm
+    End Function
+
     <Fact>
     Public Sub AMismatchedTripIsOverwrittenOrSkippedAsChosen()
         Using ui As New Ui
-            Dim frm = StartTests.StartFresh(ui)
-            OkBox(ui, "2 Schedule(s) imported successfully.")
-            Import(ui, frm, Sub(f)
-                                ChooseAll(f, MakeTts("first.tts", TripsXml("2026-03-06T00:00:00", "JPY", "500")))
-                                f.btnFinish.PerformClick()
-                            End Sub)
+            Dim frm = StartWithBothTrips(ui)
             Dim berlin = Ui.Scalar("select Sch_Id from SchedulerMaster where Sch_Name='Berlin Fair'")
 
             ' Again, with Berlin a day longer and its advance changed, Tokyo in another currency.
@@ -176,6 +182,30 @@ Public Class ImportTests
             Assert.Equal(1L, Ui.Scalar("select count(*) from ExpenceDetail"))
             Assert.Equal("JPY", Ui.Scalar("select Curr_Name from CurrencyMaster, SchedulerMaster where Curr_Id=Sch_BCurrId and Sch_Name='Tokyo Visit'"))
             Assert.Equal({"2 Schedule(s) imported successfully.", "1 Schedule(s) imported successfully."}, mBoxes)
+            Assert.False(ui.TimedOut)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnOverwriteThatFailsLeavesTheTripAsItWas()
+        Using ui As New Ui
+            Dim frm = StartWithBothTrips(ui)
+            ' Berlin again, a day longer and with an advance that is no amount: its rows are
+            ' deleted before the advance fails.
+            ui.Click("Overwrite", "Date values do not match")
+            Import(ui, frm, Sub(f)
+                                ChooseAll(f, MakeTts("second.tts", TripsXml("2026-03-07T00:00:00", "JPY", "n/a")))
+                                ClickCell(f, "dgvStatus", 0)
+                                f.btnFinish.PerformClick()
+                                Assert.True(f.Visible)
+                                f.BT_Close.PerformClick()
+                            End Sub)
+            Dim berlin = Ui.Scalar("select Sch_Id from SchedulerMaster where Sch_Name='Berlin Fair'")
+            Assert.Equal(New Date(2026, 3, 6), CDate(Ui.Scalar("select Sch_To from SchedulerMaster where Sch_Id=" & berlin)).Date)
+            Assert.Equal(500.0, CDbl(Ui.Scalar("select RP_Amount from RecPayDetail where RP_SchId=" & berlin)))
+            Assert.Equal(1L, Ui.Scalar("select count(*) from ExpenceDetail"))
+            ' The first import's message and the advance's error, no second success.
+            Assert.Equal(2, mBoxes.Count)
             Assert.False(ui.TimedOut)
         End Using
     End Sub
