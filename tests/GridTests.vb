@@ -53,6 +53,14 @@ Public Class GridTests
         GetType(DataGridView).GetMethod(pEvent, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dgv, {New DataGridViewCellEventArgs(dgv.Columns(pColumn).Index, pRow)})
     End Sub
 
+    ''' <summary>Ticks the row's select box as a click on it does.</summary>
+    Private Shared Sub Tick(ByVal dgv As DataGridView, ByVal pRow As Integer)
+        dgv.CurrentCell = dgv.Item("dgvColSelect", pRow)
+        DirectCast(dgv.CurrentCell, DataGridViewCheckBoxCell).EditingCellFormattedValue = True
+        dgv.NotifyCurrentCellDirty(True)
+        Click(dgv, "OnCellContentClick", pRow, "dgvColSelect")
+    End Sub
+
     <Fact>
     Public Sub AdvanceRowIsSavedAndLoadedWithItsIds()
         Using ui As New Ui
@@ -306,20 +314,14 @@ Public Class GridTests
             SaveAndReload(frm, "Trip C")
             Assert.Equal(2L, Id("select count(*) from RecPayDetail where RP_CurrId=(select Curr_Id from CurrencyMaster where Curr_Name='EUR')"))
             ' The tick box of the second row.
-            g.CurrentCell = g.Item("dgvColSelect", 1)
-            DirectCast(g.CurrentCell, DataGridViewCheckBoxCell).EditingCellFormattedValue = True
-            g.NotifyCurrentCellDirty(True)
-            Click(g, "OnCellContentClick", 1, "dgvColSelect")
+            Tick(g, 1)
             ui.Click("Yes", "delete")
             frm.TsmDeleteRow.PerformClick()
             Assert.Equal(2, g.Rows.Count)
             frm.tsbSave.PerformClick()
             Assert.Equal(1L, Id("select count(*) from RecPayDetail"))
             ' Cut and Paste put the row back whole, with no warning, and it is saved once.
-            g.CurrentCell = g.Item("dgvColSelect", 0)
-            DirectCast(g.CurrentCell, DataGridViewCheckBoxCell).EditingCellFormattedValue = True
-            g.NotifyCurrentCellDirty(True)
-            Click(g, "OnCellContentClick", 0, "dgvColSelect")
+            Tick(g, 0)
             frm.TsmCut.PerformClick()
             Assert.Equal(1, g.Rows.Count)
             frm.TsmPaste.PerformClick()
